@@ -31,7 +31,7 @@ Partial Public Class Form1
         ' The path is relative, so it resolves against the current working directory.
         ' Image.FromFile throws if the file is missing and keeps it locked until the image is
         ' disposed.
-        inforole_form.PictureBox1.Image = Image.FromFile("pic\" + infopic1 + ".bmp")
+        inforole_form.PictureBox1.Image = Image.FromFile("pic/" + infopic1 + ".bmp")
         inforole_form.PictureBox1.Visible = True
         inforole_form.ShowDialog()
 
@@ -47,7 +47,7 @@ Partial Public Class Form1
         ' Str puts a leading space before a positive number, so characters 1 and 2 are its first
         ' two digits: tile 10 gives " 10" and loads pic\10.bmp. Codes need at least two digits or
         ' Chars throws.
-        infoplant_form.PictureBox1.Image = Image.FromFile("pic\" + Str(infopic1).Chars(1) + Str(infopic1).Chars(2) + ".bmp")
+        infoplant_form.PictureBox1.Image = Image.FromFile("pic/" + Str(infopic1).Chars(1) + Str(infopic1).Chars(2) + ".bmp")
         infoplant_form.PictureBox1.Visible = True
         infoplant_form.ShowDialog()
 
@@ -62,7 +62,7 @@ Partial Public Class Form1
         infobuilding1_form.Label1.Text = infotext1
         ' This uses the same scheme with three digits: code 123 gives " 123" and loads
         ' pic\123.bmp. Shorter codes throw.
-        infobuilding1_form.PictureBox1.Image = Image.FromFile("pic\" + Str(infopic1).Chars(1) + Str(infopic1).Chars(2) + Str(infopic1).Chars(3) + ".bmp")
+        infobuilding1_form.PictureBox1.Image = Image.FromFile("pic/" + Str(infopic1).Chars(1) + Str(infopic1).Chars(2) + Str(infopic1).Chars(3) + ".bmp")
         infobuilding1_form.PictureBox1.Visible = True
         infobuilding1_form.ShowDialog()
 
@@ -75,7 +75,7 @@ Partial Public Class Form1
 
         infobuilding2_form.timer_label.Text = dialog_box_OK_timer
         infobuilding2_form.Label1.Text = infotext1
-        infobuilding2_form.PictureBox1.Image = Image.FromFile("pic\" + Str(infopic1).Chars(1) + Str(infopic1).Chars(2) + Str(infopic1).Chars(3) + ".bmp")
+        infobuilding2_form.PictureBox1.Image = Image.FromFile("pic/" + Str(infopic1).Chars(1) + Str(infopic1).Chars(2) + Str(infopic1).Chars(3) + ".bmp")
         infobuilding2_form.PictureBox1.Visible = True
         infobuilding2_form.ShowDialog()
 
@@ -100,7 +100,7 @@ Partial Public Class Form1
     Public Sub confirmbox_role(ByVal confirmtext1 As Object, ByVal confirmpic1 As Object)
 
         confirmrole_form.Label1.Text = confirmtext1
-        confirmrole_form.PictureBox1.Image = Image.FromFile("pic\" + confirmpic1 + ".bmp")
+        confirmrole_form.PictureBox1.Image = Image.FromFile("pic/" + confirmpic1 + ".bmp")
         confirmrole_form.PictureBox1.Visible = True
         confirmrole_form.ShowDialog()
 
@@ -116,7 +116,7 @@ Partial Public Class Form1
     Public Sub confirmbox_plant(ByVal confirmtext1 As Object, ByVal confirmpic1 As Object)
 
         confirmplant_form.Label1.Text = confirmtext1
-        confirmplant_form.PictureBox1.Image = Image.FromFile("pic\" + Str(confirmpic1).Chars(1) + Str(confirmpic1).Chars(2) + ".bmp")
+        confirmplant_form.PictureBox1.Image = Image.FromFile("pic/" + Str(confirmpic1).Chars(1) + Str(confirmpic1).Chars(2) + ".bmp")
         confirmplant_form.PictureBox1.Visible = True
         confirmplant_form.ShowDialog()
 
@@ -132,7 +132,7 @@ Partial Public Class Form1
     Public Sub confirmbox_building1(ByVal confirmtext1 As Object, ByVal confirmpic1 As Object)
 
         confirmbuilding1_form.Label1.Text = confirmtext1
-        confirmbuilding1_form.PictureBox1.Image = Image.FromFile("pic\" + Str(confirmpic1).Chars(1) + Str(confirmpic1).Chars(2) + Str(confirmpic1).Chars(3) + ".bmp")
+        confirmbuilding1_form.PictureBox1.Image = Image.FromFile("pic/" + Str(confirmpic1).Chars(1) + Str(confirmpic1).Chars(2) + Str(confirmpic1).Chars(3) + ".bmp")
         confirmbuilding1_form.PictureBox1.Visible = True
         confirmbuilding1_form.ShowDialog()
 
@@ -148,7 +148,7 @@ Partial Public Class Form1
     Public Sub confirmbox_building2(ByVal confirmtext1 As Object, ByVal confirmpic1 As Object)
 
         confirmbuilding2_form.Label1.Text = confirmtext1
-        confirmbuilding2_form.PictureBox1.Image = Image.FromFile("pic\" + Str(confirmpic1).Chars(1) + Str(confirmpic1).Chars(2) + Str(confirmpic1).Chars(3) + ".bmp")
+        confirmbuilding2_form.PictureBox1.Image = Image.FromFile("pic/" + Str(confirmpic1).Chars(1) + Str(confirmpic1).Chars(2) + Str(confirmpic1).Chars(3) + ".bmp")
         confirmbuilding2_form.PictureBox1.Visible = True
         confirmbuilding2_form.ShowDialog()
 

@@ -17,9 +17,9 @@ Partial Public Class Form1
         'Determine ship images and slot positions by number of players.
         If (number_of_players = 3) Then
 
-            shipa_pic.Image = System.Drawing.Image.FromFile("pic\ship4.bmp")
-            shipb_pic.Image = System.Drawing.Image.FromFile("pic\ship5.bmp")
-            shipc_pic.Image = System.Drawing.Image.FromFile("pic\ship6.bmp")
+            shipa_pic.Image = System.Drawing.Image.FromFile("pic/ship4.bmp")
+            shipb_pic.Image = System.Drawing.Image.FromFile("pic/ship5.bmp")
+            shipc_pic.Image = System.Drawing.Image.FromFile("pic/ship6.bmp")
 
             ' Slots sit in a grid two wide. Ships a and c use columns 32 pixels apart (512/544,
             ' 692/724), and ship b uses columns 30 apart (600/630). Rows drop by about the same
@@ -46,9 +46,9 @@ Partial Public Class Form1
 
         If (number_of_players = 4) Then
 
-            shipa_pic.Image = System.Drawing.Image.FromFile("pic\ship5.bmp")
-            shipb_pic.Image = System.Drawing.Image.FromFile("pic\ship6.bmp")
-            shipc_pic.Image = System.Drawing.Image.FromFile("pic\ship7.bmp")
+            shipa_pic.Image = System.Drawing.Image.FromFile("pic/ship5.bmp")
+            shipb_pic.Image = System.Drawing.Image.FromFile("pic/ship6.bmp")
+            shipc_pic.Image = System.Drawing.Image.FromFile("pic/ship7.bmp")
 
             shipa_slot1.Location = New Point(512, 100)
             shipa_slot2.Location = New Point(544, 100)
@@ -74,9 +74,9 @@ Partial Public Class Form1
 
         If (number_of_players = 5) Then
 
-            shipa_pic.Image = System.Drawing.Image.FromFile("pic\ship6.bmp")
-            shipb_pic.Image = System.Drawing.Image.FromFile("pic\ship7.bmp")
-            shipc_pic.Image = System.Drawing.Image.FromFile("pic\ship8.bmp")
+            shipa_pic.Image = System.Drawing.Image.FromFile("pic/ship6.bmp")
+            shipb_pic.Image = System.Drawing.Image.FromFile("pic/ship7.bmp")
+            shipc_pic.Image = System.Drawing.Image.FromFile("pic/ship8.bmp")
 
             shipa_slot1.Location = New Point(512, 106)
             shipa_slot2.Location = New Point(544, 106)
@@ -257,7 +257,7 @@ Partial Public Class Form1
             plant_p1_slot1.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             ' Image.FromFile resolves the relative path against the current working directory and
             ' throws FileNotFoundException if the bitmap is missing, so the pic folder must sit in
             ' that directory.
@@ -273,7 +273,7 @@ Partial Public Class Form1
             plant_p1_slot2.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot2.Image = Image.FromFile(tempstring)
             plant_p1_slot2.Visible = True
         End If
@@ -286,7 +286,7 @@ Partial Public Class Form1
             plant_p1_slot3.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot3.Image = Image.FromFile(tempstring)
             plant_p1_slot3.Visible = True
         End If
@@ -299,7 +299,7 @@ Partial Public Class Form1
             plant_p1_slot4.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot4.Image = Image.FromFile(tempstring)
             plant_p1_slot4.Visible = True
         End If
@@ -312,7 +312,7 @@ Partial Public Class Form1
             plant_p1_slot5.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot5.Image = Image.FromFile(tempstring)
             plant_p1_slot5.Visible = True
         End If
@@ -325,7 +325,7 @@ Partial Public Class Form1
             plant_p1_slot6.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot6.Image = Image.FromFile(tempstring)
             plant_p1_slot6.Visible = True
         End If
@@ -338,7 +338,7 @@ Partial Public Class Form1
             plant_p1_slot7.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot7.Image = Image.FromFile(tempstring)
             plant_p1_slot7.Visible = True
         End If
@@ -351,7 +351,7 @@ Partial Public Class Form1
             plant_p1_slot8.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot8.Image = Image.FromFile(tempstring)
             plant_p1_slot8.Visible = True
         End If
@@ -364,7 +364,7 @@ Partial Public Class Form1
             plant_p1_slot9.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot9.Image = Image.FromFile(tempstring)
             plant_p1_slot9.Visible = True
         End If
@@ -377,7 +377,7 @@ Partial Public Class Form1
             plant_p1_slot10.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot10.Image = Image.FromFile(tempstring)
             plant_p1_slot10.Visible = True
         End If
@@ -390,7 +390,7 @@ Partial Public Class Form1
             plant_p1_slot11.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot11.Image = Image.FromFile(tempstring)
             plant_p1_slot11.Visible = True
         End If
@@ -403,7 +403,7 @@ Partial Public Class Form1
             plant_p1_slot12.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
             plant_p1_slot12.Image = Image.FromFile(tempstring)
             plant_p1_slot12.Visible = True
         End If
@@ -429,7 +429,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot1.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot1.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot1.Visible = True
         End If
@@ -442,7 +442,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot2.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot2.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot2.Visible = True
         End If
@@ -455,7 +455,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot3.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot3.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot3.Visible = True
         End If
@@ -468,7 +468,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot4.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot4.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot4.Visible = True
         End If
@@ -481,7 +481,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot5.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot5.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot5.Visible = True
         End If
@@ -494,7 +494,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot6.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot6.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot6.Visible = True
         End If
@@ -507,7 +507,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot7.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot7.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot7.Visible = True
         End If
@@ -520,7 +520,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot8.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot8.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot8.Visible = True
         End If
@@ -533,7 +533,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot9.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot9.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot9.Visible = True
         End If
@@ -546,7 +546,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot10.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot10.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot10.Visible = True
         End If
@@ -559,7 +559,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot11.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot11.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot11.Visible = True
         End If
@@ -572,7 +572,7 @@ Partial Public Class Form1
             player2_form.plant_p2_slot12.Visible = False
         Else
             'Determine the appropriate image to display.
-            tempstring = "pic\" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
             player2_form.plant_p2_slot12.Image = Image.FromFile(tempstring)
             player2_form.plant_p2_slot12.Visible = True
         End If

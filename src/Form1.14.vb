@@ -25,7 +25,7 @@ Partial Public Class Form1
             ' one-digit value has no character 2, so the index throws. Digits after the second are
             ' dropped, so 123 also loads pic\12.bmp. Non-zero entries therefore need exactly two
             ' digits to map one-to-one onto picture files.
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             ' The path is relative, so it resolves against the process's current directory, not
             ' necessarily the executable's folder. FromFile throws FileNotFoundException when the
@@ -44,7 +44,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot2.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot2.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -57,7 +57,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot3.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot3.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -70,7 +70,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot4.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot4.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -83,7 +83,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot5.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot5.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -96,7 +96,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot6.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot6.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -109,7 +109,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot7.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot7.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -123,7 +123,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot8.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot8.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -136,7 +136,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot9.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot9.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -149,7 +149,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot10.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot10.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -162,7 +162,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot11.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot11.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -175,7 +175,7 @@ Partial Public Class Form1
         If plantations_p3_array(counter1) = 0 Then
             player3_form.plant_p3_slot12.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
             player3_form.plant_p3_slot12.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -199,7 +199,7 @@ Partial Public Class Form1
         Else
             ' Uses the same two-digit file naming as the third player's slots, so a one-digit
             ' value throws here as well.
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot1.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -211,7 +211,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot2.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot2.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -224,7 +224,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot3.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot3.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -237,7 +237,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot4.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot4.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -249,7 +249,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot5.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot5.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -261,7 +261,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot6.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot6.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -273,7 +273,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot7.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot7.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -287,7 +287,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot8.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot8.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -299,7 +299,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot9.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot9.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -312,7 +312,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot10.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot10.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -324,7 +324,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot11.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot11.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -336,7 +336,7 @@ Partial Public Class Form1
         If plantations_p4_array(counter1) = 0 Then
             player4_form.plant_p4_slot12.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
             player4_form.plant_p4_slot12.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -357,7 +357,7 @@ Partial Public Class Form1
             player5_form.plant_p5_slot1.Visible = False
         Else
             ' Uses the same two-digit file naming as the other players' slots.
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot1.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -369,7 +369,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot2.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot2.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -382,7 +382,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot3.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot3.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -395,7 +395,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot4.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot4.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -407,7 +407,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot5.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot5.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -419,7 +419,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot6.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot6.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -431,7 +431,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot7.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot7.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -445,7 +445,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot8.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot8.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -457,7 +457,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot9.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot9.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -470,7 +470,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot10.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot10.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -482,7 +482,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot11.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot11.Image = System.Drawing.Bitmap.FromFile(tempstring)
 
@@ -494,7 +494,7 @@ Partial Public Class Form1
         If plantations_p5_array(counter1) = 0 Then
             player5_form.plant_p5_slot12.Visible = False
         Else
-            tempstring = "pic\" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
+            tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
             player5_form.plant_p5_slot12.Image = System.Drawing.Bitmap.FromFile(tempstring)
 

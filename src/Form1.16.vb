@@ -21,7 +21,7 @@ Partial Public Class Form1
             ' its first three digits. For example, 123 gives " 123", which becomes "pic\123.bmp".
             ' A value below 100 has fewer than four characters, so Chars(3) throws. A value of
             ' 1000 or more is cut to its first three digits.
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             ' The path is relative, so it resolves against the process's current directory rather
             ' than the executable's folder. FromFile throws if the bitmap is missing or
             ' unreadable, and the remaining slots are then left as they were.
@@ -37,7 +37,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot2.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot2.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot2.Visible = True
         End If
@@ -48,7 +48,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot3.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot3.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot3.Visible = True
         End If
@@ -59,7 +59,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot4.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot4.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot4.Visible = True
         End If
@@ -70,7 +70,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot5.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot5.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot5.Visible = True
         End If
@@ -81,7 +81,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot6.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot6.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot6.Visible = True
         End If
@@ -92,7 +92,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot7.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot7.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot7.Visible = True
         End If
@@ -103,7 +103,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot8.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot8.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot8.Visible = True
         End If
@@ -114,7 +114,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot9.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot9.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot9.Visible = True
         End If
@@ -125,7 +125,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot10.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot10.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot10.Visible = True
         End If
@@ -136,7 +136,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot11.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot11.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot11.Visible = True
         End If
@@ -147,7 +147,7 @@ Partial Public Class Form1
         ElseIf buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot12.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot12.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot12.Visible = True
         End If
@@ -158,7 +158,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot13.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot13.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot13.Visible = True
         End If
@@ -167,7 +167,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot14.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot14.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot14.Visible = True
         End If
@@ -176,7 +176,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot15.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot15.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot15.Visible = True
         End If
@@ -185,7 +185,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot16.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot16.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot16.Visible = True
         End If
@@ -194,7 +194,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot17.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot17.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot17.Visible = True
         End If
@@ -203,7 +203,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot18.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot18.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot18.Visible = True
         End If
@@ -212,7 +212,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot19.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot19.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot19.Visible = True
         End If
@@ -221,7 +221,7 @@ Partial Public Class Form1
         If buildings_p2_array(counter1) = 0 Or buildings_p2_array(counter1) = 999 Then
             player2_form.build_p2_slot20.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
             player2_form.build_p2_slot20.Image = System.Drawing.Image.FromFile(tempstring)
             player2_form.build_p2_slot20.Visible = True
         End If

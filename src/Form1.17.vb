@@ -26,7 +26,7 @@ Partial Public Class Form1
             ' value below 100 is too short and Chars(3) throws. A value of 1000 or more keeps only
             ' its first three digits, so 1234 loads "pic\123.bmp". A negative value starts with
             ' "-" instead of a space, so -12 gives "-12" and Chars(3) throws.
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             ' The relative path is resolved against the process's current directory, not the
             ' program's folder. A missing or unreadable file throws here, and the remaining slots
             ' are not updated. FromFile keeps the file locked while the image is alive.
@@ -45,7 +45,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot2.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot2.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot2.Visible = True
         End If
@@ -59,7 +59,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot3.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot3.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot3.Visible = True
         End If
@@ -73,7 +73,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot4.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot4.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot4.Visible = True
         End If
@@ -87,7 +87,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot5.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot5.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot5.Visible = True
         End If
@@ -101,7 +101,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot6.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot6.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot6.Visible = True
         End If
@@ -115,7 +115,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot7.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot7.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot7.Visible = True
         End If
@@ -129,7 +129,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot8.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot8.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot8.Visible = True
         End If
@@ -143,7 +143,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot9.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot9.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot9.Visible = True
         End If
@@ -157,7 +157,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot10.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot10.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot10.Visible = True
         End If
@@ -170,7 +170,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot11.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot11.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot11.Visible = True
         End If
@@ -184,7 +184,7 @@ Partial Public Class Form1
             player3_form.build_p3_slot12.Visible = False
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot12.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot12.Visible = True
         End If
@@ -198,7 +198,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot13.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot13.Visible = True
         End If
@@ -210,7 +210,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot14.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot14.Visible = True
         End If
@@ -222,7 +222,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot15.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot15.Visible = True
         End If
@@ -234,7 +234,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot16.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot16.Visible = True
         End If
@@ -246,7 +246,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot17.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot17.Visible = True
         End If
@@ -258,7 +258,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot18.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot18.Visible = True
         End If
@@ -270,7 +270,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot19.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot19.Visible = True
         End If
@@ -282,7 +282,7 @@ Partial Public Class Form1
 
 
         Else
-            tempstring = "pic\" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
             player3_form.build_p3_slot20.Image = Image.FromFile(tempstring)
             player3_form.build_p3_slot20.Visible = True
         End If

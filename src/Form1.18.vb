@@ -22,7 +22,7 @@ Partial Public Class Form1
             ' first three digits. For example, 123 becomes " 123" and then "pic\123.bmp". A shown
             ' code needs at least three digits, because a shorter string has no Chars(3). From a
             ' longer code such as 1234, only "123" is used.
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             ' The relative path resolves against the process working directory, which need not be
             ' the executable's folder. Image.FromFile throws when the file is missing or is not a
             ' valid image. The file stays locked while the Image is in use.
@@ -37,7 +37,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot2.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot2.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot2.Visible = True
         End If
@@ -48,7 +48,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot3.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot3.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot3.Visible = True
         End If
@@ -59,7 +59,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot4.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot4.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot4.Visible = True
         End If
@@ -70,7 +70,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot5.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot5.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot5.Visible = True
         End If
@@ -81,7 +81,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot6.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot6.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot6.Visible = True
         End If
@@ -92,7 +92,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot7.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot7.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot7.Visible = True
         End If
@@ -103,7 +103,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot8.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot8.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot8.Visible = True
         End If
@@ -114,7 +114,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot9.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot9.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot9.Visible = True
         End If
@@ -125,7 +125,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot10.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot10.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot10.Visible = True
         End If
@@ -136,7 +136,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot11.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot11.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot11.Visible = True
         End If
@@ -147,7 +147,7 @@ Partial Public Class Form1
         ElseIf buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot12.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot12.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot12.Visible = True
         End If
@@ -158,7 +158,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot13.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot13.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot13.Visible = True
         End If
@@ -167,7 +167,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot14.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot14.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot14.Visible = True
         End If
@@ -176,7 +176,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot15.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot15.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot15.Visible = True
         End If
@@ -185,7 +185,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot16.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot16.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot16.Visible = True
         End If
@@ -194,7 +194,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot17.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot17.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot17.Visible = True
         End If
@@ -203,7 +203,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot18.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot18.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot18.Visible = True
         End If
@@ -212,7 +212,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot19.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot19.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot19.Visible = True
         End If
@@ -221,7 +221,7 @@ Partial Public Class Form1
         If buildings_p4_array(counter1) = 0 Or buildings_p4_array(counter1) = 999 Then
             player4_form.build_p4_slot20.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
             player4_form.build_p4_slot20.Image = Image.FromFile(tempstring)
             player4_form.build_p4_slot20.Visible = True
         End If

@@ -16,7 +16,7 @@ Partial Public Class Form1
             ' Str puts a leading space before a positive number, so characters 1 to 3 are its
             ' first three digits. For example, 212 gives " 212" and the path "pic\212.bmp". Codes
             ' need at least three digits, or Chars(3) is out of range.
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             ' The path is relative, so it resolves against the current working directory.
             ' Image.FromFile throws if the bitmap is missing or unreadable, and it keeps the file
             ' open while the image is alive.
@@ -31,7 +31,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot2.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot2.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot2.Visible = True
         End If
@@ -42,7 +42,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot3.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot3.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot3.Visible = True
         End If
@@ -53,7 +53,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot4.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot4.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot4.Visible = True
         End If
@@ -64,7 +64,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot5.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot5.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot5.Visible = True
         End If
@@ -75,7 +75,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot6.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot6.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot6.Visible = True
         End If
@@ -86,7 +86,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot7.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot7.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot7.Visible = True
         End If
@@ -97,7 +97,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot8.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot8.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot8.Visible = True
         End If
@@ -108,7 +108,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot9.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot9.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot9.Visible = True
         End If
@@ -119,7 +119,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot10.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot10.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot10.Visible = True
         End If
@@ -130,7 +130,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot11.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot11.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot11.Visible = True
         End If
@@ -141,7 +141,7 @@ Partial Public Class Form1
         ElseIf buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot12.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot12.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot12.Visible = True
         End If
@@ -152,7 +152,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot13.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot13.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot13.Visible = True
         End If
@@ -161,7 +161,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot14.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot14.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot14.Visible = True
         End If
@@ -170,7 +170,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot15.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot15.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot15.Visible = True
         End If
@@ -179,7 +179,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot16.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot16.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot16.Visible = True
         End If
@@ -188,7 +188,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot17.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot17.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot17.Visible = True
         End If
@@ -197,7 +197,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot18.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot18.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot18.Visible = True
         End If
@@ -206,7 +206,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot19.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot19.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot19.Visible = True
         End If
@@ -215,7 +215,7 @@ Partial Public Class Form1
         If buildings_p5_array(counter1) = 0 Or buildings_p5_array(counter1) = 999 Then
             player5_form.build_p5_slot20.Visible = False
         Else
-            tempstring = "pic\" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
+            tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
             player5_form.build_p5_slot20.Image = Image.FromFile(tempstring)
             player5_form.build_p5_slot20.Visible = True
         End If

@@ -340,7 +340,7 @@ Partial Public Class Form1
             ' its first two digits. For example, 23 gives " 23" and loads "pic\23.bmp". A value
             ' below 10 has no Chars(2) and throws, and any digits past the second are dropped, so
             ' each value must be two digits.
-            tempstring = "pic\" + Str(plantation_available_array(0)).Chars(1) + Str(plantation_available_array(0)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantation_available_array(0)).Chars(1) + Str(plantation_available_array(0)).Chars(2) + ".bmp"
             plantation_available_slot1.Visible = True
             plantation_available_slot1.Image = Image.FromFile(tempstring)
         Else
@@ -348,7 +348,7 @@ Partial Public Class Form1
         End If
 
         If plantation_available_array(1) <> 0 Then
-            tempstring = "pic\" + Str(plantation_available_array(1)).Chars(1) + Str(plantation_available_array(1)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantation_available_array(1)).Chars(1) + Str(plantation_available_array(1)).Chars(2) + ".bmp"
             plantation_available_slot2.Visible = True
             plantation_available_slot2.Image = Image.FromFile(tempstring)
         Else
@@ -356,7 +356,7 @@ Partial Public Class Form1
         End If
 
         If plantation_available_array(2) <> 0 Then
-            tempstring = "pic\" + Str(plantation_available_array(2)).Chars(1) + Str(plantation_available_array(2)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantation_available_array(2)).Chars(1) + Str(plantation_available_array(2)).Chars(2) + ".bmp"
             plantation_available_slot3.Visible = True
             plantation_available_slot3.Image = Image.FromFile(tempstring)
         Else
@@ -364,7 +364,7 @@ Partial Public Class Form1
         End If
 
         If plantation_available_array(3) <> 0 Then
-            tempstring = "pic\" + Str(plantation_available_array(3)).Chars(1) + Str(plantation_available_array(3)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantation_available_array(3)).Chars(1) + Str(plantation_available_array(3)).Chars(2) + ".bmp"
             plantation_available_slot4.Visible = True
             plantation_available_slot4.Image = Image.FromFile(tempstring)
         Else
@@ -372,7 +372,7 @@ Partial Public Class Form1
         End If
 
         If plantation_available_array(4) <> 0 Then
-            tempstring = "pic\" + Str(plantation_available_array(4)).Chars(1) + Str(plantation_available_array(4)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantation_available_array(4)).Chars(1) + Str(plantation_available_array(4)).Chars(2) + ".bmp"
             plantation_available_slot5.Visible = True
             plantation_available_slot5.Image = Image.FromFile(tempstring)
         Else
@@ -380,7 +380,7 @@ Partial Public Class Form1
         End If
 
         If plantation_available_array(5) <> 0 Then
-            tempstring = "pic\" + Str(plantation_available_array(5)).Chars(1) + Str(plantation_available_array(5)).Chars(2) + ".bmp"
+            tempstring = "pic/" + Str(plantation_available_array(5)).Chars(1) + Str(plantation_available_array(5)).Chars(2) + ".bmp"
             plantation_available_slot6.Visible = True
             plantation_available_slot6.Image = Image.FromFile(tempstring)
         Else
@@ -587,17 +587,17 @@ Partial Public Class Form1
 
         ' Only the first digit after Str()'s leading space goes into the file name. For example, 4
         ' gives "pic\b4.bmp". There is no empty-slot check, so a zero also loads a file,
-        ' "pic\b0.bmp", which must exist.
-        tempstring = "pic\b" + Str(trading_house_array(0)).Chars(1) + ".bmp"
+        ' "pic/b0.bmp", which must exist.
+        tempstring = "pic/b" + Str(trading_house_array(0)).Chars(1) + ".bmp"
         tradehouse_slot1.Image = Image.FromFile(tempstring)
 
-        tempstring = "pic\b" + Str(trading_house_array(1)).Chars(1) + ".bmp"
+        tempstring = "pic/b" + Str(trading_house_array(1)).Chars(1) + ".bmp"
         tradehouse_slot2.Image = Image.FromFile(tempstring)
 
-        tempstring = "pic\b" + Str(trading_house_array(2)).Chars(1) + ".bmp"
+        tempstring = "pic/b" + Str(trading_house_array(2)).Chars(1) + ".bmp"
         tradehouse_slot3.Image = Image.FromFile(tempstring)
 
-        tempstring = "pic\b" + Str(trading_house_array(3)).Chars(1) + ".bmp"
+        tempstring = "pic/b" + Str(trading_house_array(3)).Chars(1) + ".bmp"
         tradehouse_slot4.Image = Image.FromFile(tempstring)
 
     End Sub

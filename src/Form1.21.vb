@@ -48,7 +48,7 @@ Partial Public Class Form1
         ' Str puts a leading space before a non-negative number, so Chars(1) is its first digit.
         ' For example, Str(3) is " 3", which gives "pic\b3.bmp". Only that one digit reaches the
         ' file name, so index 2 must hold a code from 0 to 9 for its own picture to load.
-        tempstring = "pic\" & "b" & Str(shipa_array(2)).Chars(1) & ".bmp"
+        tempstring = "pic/" & "b" & Str(shipa_array(2)).Chars(1) & ".bmp"
         ' Slots fill from slot 1 upward: slot n shows the good when index 1 is n or more. For
         ' example, a value of 3 shows slots 1 to 3 and hides the rest. A value of 0 or less hides
         ' every slot.
@@ -59,7 +59,7 @@ Partial Public Class Form1
             shipa_slot1.Image = Image.FromFile(tempstring)
             shipa_slot1.Visible = True
         Else
-            shipa_slot1.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot1.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot1.Visible = False
         End If
 
@@ -67,7 +67,7 @@ Partial Public Class Form1
             shipa_slot2.Image = Image.FromFile(tempstring)
             shipa_slot2.Visible = True
         Else
-            shipa_slot2.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot2.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot2.Visible = False
         End If
 
@@ -75,7 +75,7 @@ Partial Public Class Form1
             shipa_slot3.Image = Image.FromFile(tempstring)
             shipa_slot3.Visible = True
         Else
-            shipa_slot3.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot3.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot3.Visible = False
         End If
 
@@ -83,7 +83,7 @@ Partial Public Class Form1
             shipa_slot4.Image = Image.FromFile(tempstring)
             shipa_slot4.Visible = True
         Else
-            shipa_slot4.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot4.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot4.Visible = False
         End If
 
@@ -91,7 +91,7 @@ Partial Public Class Form1
             shipa_slot5.Image = Image.FromFile(tempstring)
             shipa_slot5.Visible = True
         Else
-            shipa_slot5.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot5.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot5.Visible = False
         End If
 
@@ -99,17 +99,17 @@ Partial Public Class Form1
             shipa_slot6.Image = Image.FromFile(tempstring)
             shipa_slot6.Visible = True
         Else
-            shipa_slot6.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot6.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot6.Visible = False
         End If
         ' Ship b takes its picture from shipb_array(2) the same way, which is why tempstring is
         ' rebuilt before its slots.
-        tempstring = "pic\" & "b" & Str(shipb_array(2)).Chars(1) & ".bmp"
+        tempstring = "pic/" & "b" & Str(shipb_array(2)).Chars(1) & ".bmp"
         If shipb_array(1) >= 1 Then
             shipb_slot1.Image = Image.FromFile(tempstring)
             shipb_slot1.Visible = True
         Else
-            shipb_slot1.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot1.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot1.Visible = False
         End If
 
@@ -117,7 +117,7 @@ Partial Public Class Form1
             shipb_slot2.Image = Image.FromFile(tempstring)
             shipb_slot2.Visible = True
         Else
-            shipb_slot2.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot2.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot2.Visible = False
         End If
 
@@ -125,7 +125,7 @@ Partial Public Class Form1
             shipb_slot3.Image = Image.FromFile(tempstring)
             shipb_slot3.Visible = True
         Else
-            shipb_slot3.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot3.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot3.Visible = False
         End If
 
@@ -133,7 +133,7 @@ Partial Public Class Form1
             shipb_slot4.Image = Image.FromFile(tempstring)
             shipb_slot4.Visible = True
         Else
-            shipb_slot4.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot4.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot4.Visible = False
         End If
 
@@ -141,7 +141,7 @@ Partial Public Class Form1
             shipb_slot5.Image = Image.FromFile(tempstring)
             shipb_slot5.Visible = True
         Else
-            shipb_slot5.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot5.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot5.Visible = False
         End If
 
@@ -149,7 +149,7 @@ Partial Public Class Form1
             shipb_slot6.Image = Image.FromFile(tempstring)
             shipb_slot6.Visible = True
         Else
-            shipb_slot6.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot6.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot6.Visible = False
         End If
 
@@ -157,16 +157,16 @@ Partial Public Class Form1
             shipb_slot7.Image = Image.FromFile(tempstring)
             shipb_slot7.Visible = True
         Else
-            shipb_slot7.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot7.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot7.Visible = False
         End If
 
-        tempstring = "pic\" & "b" & Str(shipc_array(2)).Chars(1) & ".bmp"
+        tempstring = "pic/" & "b" & Str(shipc_array(2)).Chars(1) & ".bmp"
         If shipc_array(1) >= 1 Then
             shipc_slot1.Image = Image.FromFile(tempstring)
             shipc_slot1.Visible = True
         Else
-            shipc_slot1.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot1.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot1.Visible = False
         End If
 
@@ -174,7 +174,7 @@ Partial Public Class Form1
             shipc_slot2.Image = Image.FromFile(tempstring)
             shipc_slot2.Visible = True
         Else
-            shipc_slot2.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot2.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot2.Visible = False
         End If
 
@@ -182,7 +182,7 @@ Partial Public Class Form1
             shipc_slot3.Image = Image.FromFile(tempstring)
             shipc_slot3.Visible = True
         Else
-            shipc_slot3.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot3.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot3.Visible = False
         End If
 
@@ -190,7 +190,7 @@ Partial Public Class Form1
             shipc_slot4.Image = Image.FromFile(tempstring)
             shipc_slot4.Visible = True
         Else
-            shipc_slot4.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot4.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot4.Visible = False
         End If
 
@@ -198,7 +198,7 @@ Partial Public Class Form1
             shipc_slot5.Image = Image.FromFile(tempstring)
             shipc_slot5.Visible = True
         Else
-            shipc_slot5.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot5.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot5.Visible = False
         End If
 
@@ -206,7 +206,7 @@ Partial Public Class Form1
             shipc_slot6.Image = Image.FromFile(tempstring)
             shipc_slot6.Visible = True
         Else
-            shipc_slot6.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot6.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot6.Visible = False
         End If
 
@@ -214,7 +214,7 @@ Partial Public Class Form1
             shipc_slot7.Image = Image.FromFile(tempstring)
             shipc_slot7.Visible = True
         Else
-            shipc_slot7.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot7.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot7.Visible = False
         End If
 
@@ -222,7 +222,7 @@ Partial Public Class Form1
             shipc_slot8.Image = Image.FromFile(tempstring)
             shipc_slot8.Visible = True
         Else
-            shipc_slot8.Image = Image.FromFile("pic\b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot8.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot8.Visible = False
         End If
 

@@ -75,7 +75,7 @@ Partial Public Class Form1
     Public Sub end_trader_phase()
         'add trading house goods to goods bank
         If trading_house_array(3) <> 0 Then 'yes we full
-            infobox_role("The Trading House is full. It will now be emptied.", "role_Trader")
+            infobox_role("The Trading House is full. It will now be emptied.", "role_trader")
             For counter1 = 0 To 3
                 If trading_house_array(counter1) <> 0 Then
                     ' Each slot holds a good number one above its bank index, and 0 means empty. A

@@ -27,7 +27,7 @@ Partial Public Class Form1
             ' first three digits. For example, 123 becomes " 123", which becomes "pic\123.bmp". A
             ' code under 100 or a negative code has fewer than four characters and throws here. A
             ' code over 999 is cut to its first three digits, so 1234 loads "pic\123.bmp".
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             ' The path is relative, so it resolves against the process's current directory, not
             ' the program's folder. FromFile throws if the file is missing or is not a readable
             ' image. Any later slots then keep their old state.
@@ -42,7 +42,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot2.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot2.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot2.Visible = True
         End If
@@ -54,7 +54,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot3.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot3.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot3.Visible = True
         End If
@@ -66,7 +66,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot4.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot4.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot4.Visible = True
         End If
@@ -78,7 +78,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot5.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot5.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot5.Visible = True
         End If
@@ -90,7 +90,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot6.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot6.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot6.Visible = True
         End If
@@ -102,7 +102,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot7.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot7.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot7.Visible = True
         End If
@@ -114,7 +114,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot8.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot8.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot8.Visible = True
         End If
@@ -126,7 +126,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot9.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot9.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot9.Visible = True
         End If
@@ -138,7 +138,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot10.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot10.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot10.Visible = True
         End If
@@ -150,7 +150,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot11.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot11.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot11.Visible = True
         End If
@@ -162,7 +162,7 @@ Partial Public Class Form1
         ElseIf buildings_p1_array(counter1) = 999 Then
             build_p1_slot12.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot12.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot12.Visible = True
         End If
@@ -174,7 +174,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot13.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot13.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot13.Visible = True
         End If
@@ -184,7 +184,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot14.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot14.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot14.Visible = True
         End If
@@ -194,7 +194,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot15.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot15.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot15.Visible = True
         End If
@@ -204,7 +204,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot16.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot16.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot16.Visible = True
         End If
@@ -214,7 +214,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot17.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot17.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot17.Visible = True
         End If
@@ -224,7 +224,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot18.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot18.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot18.Visible = True
         End If
@@ -234,7 +234,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot19.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot19.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot19.Visible = True
         End If
@@ -244,7 +244,7 @@ Partial Public Class Form1
         If buildings_p1_array(counter1) = 0 Or buildings_p1_array(counter1) = 999 Then
             build_p1_slot20.Visible = False
         Else
-            Me.tempstring = "pic\" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
+            Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
             build_p1_slot20.Image = System.Drawing.Image.FromFile(Me.tempstring) ' picture stuff
             build_p1_slot20.Visible = True
         End If

@@ -1,0 +1,98 @@
+Public Class Infonopic
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents timer_label As System.Windows.Forms.Label
+    Friend WithEvents ok_button As System.Windows.Forms.Button
+    Friend WithEvents infonopic_timer1 As System.Windows.Forms.Timer
+
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.timer_label = New System.Windows.Forms.Label()
+        Me.ok_button = New System.Windows.Forms.Button()
+        Me.infonopic_timer1 = New System.Windows.Forms.Timer(Me.components)
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(12, 12)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(316, 96)
+        Me.Label1.TabIndex = 0
+        '
+        'timer_label
+        '
+        Me.timer_label.Location = New System.Drawing.Point(12, 120)
+        Me.timer_label.Name = "timer_label"
+        Me.timer_label.Size = New System.Drawing.Size(40, 16)
+        Me.timer_label.TabIndex = 1
+        '
+        'ok_button
+        '
+        Me.ok_button.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.ok_button.Location = New System.Drawing.Point(248, 116)
+        Me.ok_button.Name = "ok_button"
+        Me.ok_button.Size = New System.Drawing.Size(80, 24)
+        Me.ok_button.TabIndex = 2
+        Me.ok_button.Text = "OK"
+        '
+        'Infonopic
+        '
+        Me.AcceptButton = Me.ok_button
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.ok_button
+        Me.ClientSize = New System.Drawing.Size(340, 152)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.timer_label)
+        Me.Controls.Add(Me.ok_button)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "Infonopic"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Information"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+    ' Form1 sets the seconds in timer_label and starts the timer before ShowDialog. Each tick
+    ' counts down one second, and at 0 the box closes as if OK were clicked.
+    Private Sub infonopic_timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles infonopic_timer1.Tick
+        timer_label.Text = CInt(timer_label.Text) - 1
+        If CInt(timer_label.Text) <= 0 Then
+            Me.Close()
+        End If
+    End Sub
+
+    ' However the box closes, its timer stops, since Form1 never stops it.
+    Private Sub Infonopic_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        infonopic_timer1.Enabled = False
+    End Sub
+
+End Class
