@@ -78,6 +78,8 @@ Public Class Play
                     Exit Sub
                 End If
                 last_box = box
+                RemoveHandler box.VisibleChanged, AddressOf shown_again
+                AddHandler box.VisibleChanged, AddressOf shown_again
                 Dim text As Control() = box.Controls.Find("Label1", True)
                 seen.Add(box.GetType().Name & ": " & If(text.Length > 0, text(0).Text, ""))
                 Dim answer As Object = If(answers.Count > 0, answers.Dequeue(), "OK")
@@ -89,6 +91,12 @@ Public Class Play
                 Exit Sub
             End If
         Next
+    End Sub
+
+    ' Mono keeps a reused box's DialogResult when it is shown again, so showing it again
+    ' makes it a new box to answer.
+    Private Sub shown_again(ByVal sender As Object, ByVal e As EventArgs)
+        If sender Is last_box And CType(sender, Form).Visible Then last_box = Nothing
     End Sub
 
     ' Clicks the button with this text on a box, or closes it and fails the test if it has none.
