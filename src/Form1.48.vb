@@ -107,8 +107,9 @@ Partial Public Class Form1
 							End If
 						Else
 							' At 12 plantations the settler choice is used up even though nothing
-							' is taken.
+							' is taken, and the turn ends as with a plantation slot.
 							p1_chose_plantation = True
+							p1_ready_to_end_settler = True
 							infobox_nopic("You already have 12 plantations. You cannot take another. Your turn is over.")
 						End If
 						
