@@ -194,6 +194,7 @@ Partial Public Class Form1
     ''' 10.
     ''' </summary>
     Public Sub determine_if_afford_large()
+        determine_manned_quarries()     'fresh quarry counts for the discounts below
 
         ' Both discounts are reset before the branches, so any player without a branch ends with a
         ' cost of 0. afford_large is not reset, so it is only assigned for players 2 to 5.

@@ -266,7 +266,7 @@ Partial Public Class Form1
                 If buyable = True And num_manned_quarries_p2 >= 1 And p2_built = False Then
                     Infobox_Building1(p2_name & " built the Small Market.", 130)
                     p2_process_building(130)
-                    buildings_available_array(build_available_slot) -= 1
+                    buildings_available_array(2) -= 1
                     gold_p2 = gold_p2 - build_final_cost
                     p2_ai_done = True
                     p2_built = True
@@ -276,7 +276,7 @@ Partial Public Class Form1
                 If buyable = True And num_manned_quarries_p2 >= 1 And p2_built = False Then
                     Infobox_Building1(p2_name & " built the Small Indigo Plant.", 110)
                     p2_process_building(110)
-                    buildings_available_array(build_available_slot) -= 1
+                    buildings_available_array(0) -= 1
                     gold_p2 = gold_p2 - build_final_cost
                     p2_ai_done = True
                     p2_built = True
@@ -577,7 +577,7 @@ Partial Public Class Form1
         If buyable = True And num_manned_quarries_p2 >= 1 And p2_built = False And p2_ai_done = False Then
             Infobox_Building1(p2_name & " built the Small Market.", 130)
             p2_process_building(130)
-            buildings_available_array(build_available_slot) -= 1
+            buildings_available_array(2) -= 1
             gold_p2 = gold_p2 - build_final_cost
             p2_ai_done = True
             p2_built = True
@@ -587,7 +587,7 @@ Partial Public Class Form1
         If buyable = True And num_manned_quarries_p2 >= 1 And p2_built = False And p2_ai_done = False Then
             Infobox_Building1(p2_name & " built the Small Indigo Plant.", 110)
             p2_process_building(110)
-            buildings_available_array(build_available_slot) -= 1
+            buildings_available_array(0) -= 1
             gold_p2 = gold_p2 - build_final_cost
             p2_ai_done = True
             p2_built = True

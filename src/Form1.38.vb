@@ -292,7 +292,7 @@ Partial Public Class Form1
                     If num_manned_quarries_p3 >= 1 And p3_built = False Then
                         infobox_building1(p3_name & " built the Small Market.", 130)
                         p3_process_building(130)
-                        buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                        buildings_available_array(2) = buildings_available_array(2) - 1
                         gold_p3 = gold_p3 - build_final_cost
                         p3_ai_done = True
                         p3_built = True
@@ -305,7 +305,7 @@ Partial Public Class Form1
                     If num_manned_quarries_p3 >= 1 And p3_built = False Then
                         infobox_building1(p3_name & " built the Small Indigo Plant.", 110)
                         p3_process_building(110)
-                        buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                        buildings_available_array(0) = buildings_available_array(0) - 1
                         gold_p3 = gold_p3 - build_final_cost
                         p3_ai_done = True
                         p3_built = True
@@ -623,7 +623,7 @@ Partial Public Class Form1
             If num_manned_quarries_p3 >= 1 And p3_built = False And p3_ai_done = False Then
                 infobox_building1(p3_name & " built the Small Market.", 130)
                 p3_process_building(130)
-                buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                buildings_available_array(2) = buildings_available_array(2) - 1
                 gold_p3 = gold_p3 - build_final_cost
                 p3_ai_done = True
                 p3_built = True
@@ -635,7 +635,7 @@ Partial Public Class Form1
             If num_manned_quarries_p3 >= 1 And p3_built = False And p3_ai_done = False Then
                 infobox_building1(p3_name & " built the Small Indigo Plant.", 110)
                 p3_process_building(110)
-                buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                buildings_available_array(0) = buildings_available_array(0) - 1
                 gold_p3 = gold_p3 - build_final_cost
                 p3_ai_done = True
                 p3_built = True

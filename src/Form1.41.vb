@@ -350,7 +350,7 @@ Partial Public Class Form1
                 If buyable = True And num_manned_quarries_p4 >= 1 And p4_built = False Then
                     infobox_building1(p4_name + " built the Small Market.", 130)
                     p4_process_building(130)
-                    buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                    buildings_available_array(2) = buildings_available_array(2) - 1
                     gold_p4 = gold_p4 - build_final_cost
                     p4_ai_done = True : p4_built = True
                     update_all_labels()
@@ -362,7 +362,7 @@ Partial Public Class Form1
                 If buyable = True And num_manned_quarries_p4 >= 1 And p4_built = False Then
                     infobox_building1(p4_name + " built the Small Indigo Plant.", 110)
                     p4_process_building(110)
-                    buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                    buildings_available_array(0) = buildings_available_array(0) - 1
                     gold_p4 = gold_p4 - build_final_cost
                     p4_ai_done = True : p4_built = True
                     update_all_labels()
@@ -773,7 +773,7 @@ Partial Public Class Form1
         If buyable = True And num_manned_quarries_p4 >= 1 And p4_built = False And p4_ai_done = False Then
             infobox_building1(p4_name + " built the Small Market.", 130)
             p4_process_building(130)
-            buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+            buildings_available_array(2) = buildings_available_array(2) - 1
             gold_p4 = gold_p4 - build_final_cost
             p4_ai_done = True : p4_built = True
             update_all_labels()
@@ -783,7 +783,7 @@ Partial Public Class Form1
         If buyable = True And num_manned_quarries_p4 >= 1 And p4_built = False And p4_ai_done = False Then
             infobox_building1(p4_name + " built the Small Indigo Plant.", 110)
             p4_process_building(110)
-            buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+            buildings_available_array(0) = buildings_available_array(0) - 1
             gold_p4 = gold_p4 - build_final_cost
             p4_ai_done = True : p4_built = True
             update_all_labels()

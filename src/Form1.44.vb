@@ -357,7 +357,7 @@ Partial Public Class Form1
 
                     p5_process_building(130)
 
-                    buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                    buildings_available_array(2) = buildings_available_array(2) - 1
                     gold_p5 = gold_p5 - build_final_cost
 
                     p5_ai_done = True
@@ -375,7 +375,7 @@ Partial Public Class Form1
 
                     p5_process_building(110)
 
-                    buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+                    buildings_available_array(0) = buildings_available_array(0) - 1
                     gold_p5 = gold_p5 - build_final_cost
 
                     p5_ai_done = True
@@ -753,7 +753,7 @@ Partial Public Class Form1
 
             p5_process_building(130)
 
-            buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+            buildings_available_array(2) = buildings_available_array(2) - 1
             gold_p5 = gold_p5 - build_final_cost
 
             p5_ai_done = True
@@ -768,7 +768,7 @@ Partial Public Class Form1
 
             p5_process_building(110)
 
-            buildings_available_array(build_available_slot) = buildings_available_array(build_available_slot) - 1
+            buildings_available_array(0) = buildings_available_array(0) - 1
             gold_p5 = gold_p5 - build_final_cost
 
             p5_ai_done = True
