@@ -133,7 +133,7 @@ Public Class Score1
         Me.GroupBox1.Controls.Add(Me.p1_tie_breaker_label)
         Me.GroupBox1.Location = New System.Drawing.Point(72, 8)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(140, 90)
+        Me.GroupBox1.Size = New System.Drawing.Size(112, 90)
         Me.GroupBox1.TabIndex = 0
         Me.GroupBox1.TabStop = False
         '
@@ -142,22 +142,22 @@ Public Class Score1
         Me.p1_name_label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.p1_name_label.Location = New System.Drawing.Point(6, 14)
         Me.p1_name_label.Name = "p1_name_label"
-        Me.p1_name_label.Size = New System.Drawing.Size(128, 14)
+        Me.p1_name_label.Size = New System.Drawing.Size(100, 14)
         Me.p1_name_label.TabIndex = 1
         '
         'Label1
         '
         Me.Label1.Location = New System.Drawing.Point(6, 30)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(96, 14)
+        Me.Label1.Size = New System.Drawing.Size(76, 14)
         Me.Label1.TabIndex = 2
         Me.Label1.Text = "VP Total"
         '
         'p1_vp_total_label
         '
-        Me.p1_vp_total_label.Location = New System.Drawing.Point(104, 30)
+        Me.p1_vp_total_label.Location = New System.Drawing.Point(82, 30)
         Me.p1_vp_total_label.Name = "p1_vp_total_label"
-        Me.p1_vp_total_label.Size = New System.Drawing.Size(30, 14)
+        Me.p1_vp_total_label.Size = New System.Drawing.Size(26, 14)
         Me.p1_vp_total_label.TabIndex = 3
         Me.p1_vp_total_label.Text = "0"
         '
@@ -165,15 +165,15 @@ Public Class Score1
         '
         Me.Label2.Location = New System.Drawing.Point(6, 44)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(96, 14)
+        Me.Label2.Size = New System.Drawing.Size(76, 14)
         Me.Label2.TabIndex = 4
         Me.Label2.Text = "VP Chips"
         '
         'p1_vp_chips_label
         '
-        Me.p1_vp_chips_label.Location = New System.Drawing.Point(104, 44)
+        Me.p1_vp_chips_label.Location = New System.Drawing.Point(82, 44)
         Me.p1_vp_chips_label.Name = "p1_vp_chips_label"
-        Me.p1_vp_chips_label.Size = New System.Drawing.Size(30, 14)
+        Me.p1_vp_chips_label.Size = New System.Drawing.Size(26, 14)
         Me.p1_vp_chips_label.TabIndex = 5
         Me.p1_vp_chips_label.Text = "0"
         '
@@ -181,15 +181,15 @@ Public Class Score1
         '
         Me.Label3.Location = New System.Drawing.Point(6, 58)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(96, 14)
+        Me.Label3.Size = New System.Drawing.Size(76, 14)
         Me.Label3.TabIndex = 6
         Me.Label3.Text = "VP Buildings"
         '
         'p1_vp_buildings_label
         '
-        Me.p1_vp_buildings_label.Location = New System.Drawing.Point(104, 58)
+        Me.p1_vp_buildings_label.Location = New System.Drawing.Point(82, 58)
         Me.p1_vp_buildings_label.Name = "p1_vp_buildings_label"
-        Me.p1_vp_buildings_label.Size = New System.Drawing.Size(30, 14)
+        Me.p1_vp_buildings_label.Size = New System.Drawing.Size(26, 14)
         Me.p1_vp_buildings_label.TabIndex = 7
         Me.p1_vp_buildings_label.Text = "0"
         '
@@ -197,15 +197,15 @@ Public Class Score1
         '
         Me.Label4.Location = New System.Drawing.Point(6, 72)
         Me.Label4.Name = "Label4"
-        Me.Label4.Size = New System.Drawing.Size(96, 14)
+        Me.Label4.Size = New System.Drawing.Size(76, 14)
         Me.Label4.TabIndex = 8
-        Me.Label4.Text = "Goods/Doubloons"
+        Me.Label4.Text = "Tie-breaker"
         '
         'p1_tie_breaker_label
         '
-        Me.p1_tie_breaker_label.Location = New System.Drawing.Point(104, 72)
+        Me.p1_tie_breaker_label.Location = New System.Drawing.Point(82, 72)
         Me.p1_tie_breaker_label.Name = "p1_tie_breaker_label"
-        Me.p1_tie_breaker_label.Size = New System.Drawing.Size(30, 14)
+        Me.p1_tie_breaker_label.Size = New System.Drawing.Size(26, 14)
         Me.p1_tie_breaker_label.TabIndex = 9
         Me.p1_tie_breaker_label.Text = "0"
         '
@@ -222,7 +222,7 @@ Public Class Score1
         Me.GroupBox2.Controls.Add(Me.p2_tie_breaker_label)
         Me.GroupBox2.Location = New System.Drawing.Point(216, 8)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(140, 90)
+        Me.GroupBox2.Size = New System.Drawing.Size(112, 90)
         Me.GroupBox2.TabIndex = 10
         Me.GroupBox2.TabStop = False
         '
@@ -231,22 +231,22 @@ Public Class Score1
         Me.p2_name_label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.p2_name_label.Location = New System.Drawing.Point(6, 14)
         Me.p2_name_label.Name = "p2_name_label"
-        Me.p2_name_label.Size = New System.Drawing.Size(128, 14)
+        Me.p2_name_label.Size = New System.Drawing.Size(100, 14)
         Me.p2_name_label.TabIndex = 11
         '
         'Label5
         '
         Me.Label5.Location = New System.Drawing.Point(6, 30)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(96, 14)
+        Me.Label5.Size = New System.Drawing.Size(76, 14)
         Me.Label5.TabIndex = 12
         Me.Label5.Text = "VP Total"
         '
         'p2_vp_total_label
         '
-        Me.p2_vp_total_label.Location = New System.Drawing.Point(104, 30)
+        Me.p2_vp_total_label.Location = New System.Drawing.Point(82, 30)
         Me.p2_vp_total_label.Name = "p2_vp_total_label"
-        Me.p2_vp_total_label.Size = New System.Drawing.Size(30, 14)
+        Me.p2_vp_total_label.Size = New System.Drawing.Size(26, 14)
         Me.p2_vp_total_label.TabIndex = 13
         Me.p2_vp_total_label.Text = "0"
         '
@@ -254,15 +254,15 @@ Public Class Score1
         '
         Me.Label6.Location = New System.Drawing.Point(6, 44)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(96, 14)
+        Me.Label6.Size = New System.Drawing.Size(76, 14)
         Me.Label6.TabIndex = 14
         Me.Label6.Text = "VP Chips"
         '
         'p2_vp_chips_label
         '
-        Me.p2_vp_chips_label.Location = New System.Drawing.Point(104, 44)
+        Me.p2_vp_chips_label.Location = New System.Drawing.Point(82, 44)
         Me.p2_vp_chips_label.Name = "p2_vp_chips_label"
-        Me.p2_vp_chips_label.Size = New System.Drawing.Size(30, 14)
+        Me.p2_vp_chips_label.Size = New System.Drawing.Size(26, 14)
         Me.p2_vp_chips_label.TabIndex = 15
         Me.p2_vp_chips_label.Text = "0"
         '
@@ -270,15 +270,15 @@ Public Class Score1
         '
         Me.Label7.Location = New System.Drawing.Point(6, 58)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(96, 14)
+        Me.Label7.Size = New System.Drawing.Size(76, 14)
         Me.Label7.TabIndex = 16
         Me.Label7.Text = "VP Buildings"
         '
         'p2_vp_buildings_label
         '
-        Me.p2_vp_buildings_label.Location = New System.Drawing.Point(104, 58)
+        Me.p2_vp_buildings_label.Location = New System.Drawing.Point(82, 58)
         Me.p2_vp_buildings_label.Name = "p2_vp_buildings_label"
-        Me.p2_vp_buildings_label.Size = New System.Drawing.Size(30, 14)
+        Me.p2_vp_buildings_label.Size = New System.Drawing.Size(26, 14)
         Me.p2_vp_buildings_label.TabIndex = 17
         Me.p2_vp_buildings_label.Text = "0"
         '
@@ -286,15 +286,15 @@ Public Class Score1
         '
         Me.Label8.Location = New System.Drawing.Point(6, 72)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(96, 14)
+        Me.Label8.Size = New System.Drawing.Size(76, 14)
         Me.Label8.TabIndex = 18
-        Me.Label8.Text = "Goods/Doubloons"
+        Me.Label8.Text = "Tie-breaker"
         '
         'p2_tie_breaker_label
         '
-        Me.p2_tie_breaker_label.Location = New System.Drawing.Point(104, 72)
+        Me.p2_tie_breaker_label.Location = New System.Drawing.Point(82, 72)
         Me.p2_tie_breaker_label.Name = "p2_tie_breaker_label"
-        Me.p2_tie_breaker_label.Size = New System.Drawing.Size(30, 14)
+        Me.p2_tie_breaker_label.Size = New System.Drawing.Size(26, 14)
         Me.p2_tie_breaker_label.TabIndex = 19
         Me.p2_tie_breaker_label.Text = "0"
         '
@@ -311,7 +311,7 @@ Public Class Score1
         Me.GroupBox3.Controls.Add(Me.p3_tie_breaker_label)
         Me.GroupBox3.Location = New System.Drawing.Point(360, 8)
         Me.GroupBox3.Name = "GroupBox3"
-        Me.GroupBox3.Size = New System.Drawing.Size(140, 90)
+        Me.GroupBox3.Size = New System.Drawing.Size(112, 90)
         Me.GroupBox3.TabIndex = 20
         Me.GroupBox3.TabStop = False
         '
@@ -320,22 +320,22 @@ Public Class Score1
         Me.p3_name_label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.p3_name_label.Location = New System.Drawing.Point(6, 14)
         Me.p3_name_label.Name = "p3_name_label"
-        Me.p3_name_label.Size = New System.Drawing.Size(128, 14)
+        Me.p3_name_label.Size = New System.Drawing.Size(100, 14)
         Me.p3_name_label.TabIndex = 21
         '
         'Label9
         '
         Me.Label9.Location = New System.Drawing.Point(6, 30)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(96, 14)
+        Me.Label9.Size = New System.Drawing.Size(76, 14)
         Me.Label9.TabIndex = 22
         Me.Label9.Text = "VP Total"
         '
         'p3_vp_total_label
         '
-        Me.p3_vp_total_label.Location = New System.Drawing.Point(104, 30)
+        Me.p3_vp_total_label.Location = New System.Drawing.Point(82, 30)
         Me.p3_vp_total_label.Name = "p3_vp_total_label"
-        Me.p3_vp_total_label.Size = New System.Drawing.Size(30, 14)
+        Me.p3_vp_total_label.Size = New System.Drawing.Size(26, 14)
         Me.p3_vp_total_label.TabIndex = 23
         Me.p3_vp_total_label.Text = "0"
         '
@@ -343,15 +343,15 @@ Public Class Score1
         '
         Me.Label10.Location = New System.Drawing.Point(6, 44)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(96, 14)
+        Me.Label10.Size = New System.Drawing.Size(76, 14)
         Me.Label10.TabIndex = 24
         Me.Label10.Text = "VP Chips"
         '
         'p3_vp_chips_label
         '
-        Me.p3_vp_chips_label.Location = New System.Drawing.Point(104, 44)
+        Me.p3_vp_chips_label.Location = New System.Drawing.Point(82, 44)
         Me.p3_vp_chips_label.Name = "p3_vp_chips_label"
-        Me.p3_vp_chips_label.Size = New System.Drawing.Size(30, 14)
+        Me.p3_vp_chips_label.Size = New System.Drawing.Size(26, 14)
         Me.p3_vp_chips_label.TabIndex = 25
         Me.p3_vp_chips_label.Text = "0"
         '
@@ -359,15 +359,15 @@ Public Class Score1
         '
         Me.Label11.Location = New System.Drawing.Point(6, 58)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(96, 14)
+        Me.Label11.Size = New System.Drawing.Size(76, 14)
         Me.Label11.TabIndex = 26
         Me.Label11.Text = "VP Buildings"
         '
         'p3_vp_buildings_label
         '
-        Me.p3_vp_buildings_label.Location = New System.Drawing.Point(104, 58)
+        Me.p3_vp_buildings_label.Location = New System.Drawing.Point(82, 58)
         Me.p3_vp_buildings_label.Name = "p3_vp_buildings_label"
-        Me.p3_vp_buildings_label.Size = New System.Drawing.Size(30, 14)
+        Me.p3_vp_buildings_label.Size = New System.Drawing.Size(26, 14)
         Me.p3_vp_buildings_label.TabIndex = 27
         Me.p3_vp_buildings_label.Text = "0"
         '
@@ -375,15 +375,15 @@ Public Class Score1
         '
         Me.Label12.Location = New System.Drawing.Point(6, 72)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(96, 14)
+        Me.Label12.Size = New System.Drawing.Size(76, 14)
         Me.Label12.TabIndex = 28
-        Me.Label12.Text = "Goods/Doubloons"
+        Me.Label12.Text = "Tie-breaker"
         '
         'p3_tie_breaker_label
         '
-        Me.p3_tie_breaker_label.Location = New System.Drawing.Point(104, 72)
+        Me.p3_tie_breaker_label.Location = New System.Drawing.Point(82, 72)
         Me.p3_tie_breaker_label.Name = "p3_tie_breaker_label"
-        Me.p3_tie_breaker_label.Size = New System.Drawing.Size(30, 14)
+        Me.p3_tie_breaker_label.Size = New System.Drawing.Size(26, 14)
         Me.p3_tie_breaker_label.TabIndex = 29
         Me.p3_tie_breaker_label.Text = "0"
         '
@@ -400,7 +400,7 @@ Public Class Score1
         Me.groupbox4.Controls.Add(Me.p4_tie_breaker_label)
         Me.groupbox4.Location = New System.Drawing.Point(504, 8)
         Me.groupbox4.Name = "groupbox4"
-        Me.groupbox4.Size = New System.Drawing.Size(140, 90)
+        Me.groupbox4.Size = New System.Drawing.Size(112, 90)
         Me.groupbox4.TabIndex = 30
         Me.groupbox4.TabStop = False
         '
@@ -409,22 +409,22 @@ Public Class Score1
         Me.p4_name_label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.p4_name_label.Location = New System.Drawing.Point(6, 14)
         Me.p4_name_label.Name = "p4_name_label"
-        Me.p4_name_label.Size = New System.Drawing.Size(128, 14)
+        Me.p4_name_label.Size = New System.Drawing.Size(100, 14)
         Me.p4_name_label.TabIndex = 31
         '
         'Label13
         '
         Me.Label13.Location = New System.Drawing.Point(6, 30)
         Me.Label13.Name = "Label13"
-        Me.Label13.Size = New System.Drawing.Size(96, 14)
+        Me.Label13.Size = New System.Drawing.Size(76, 14)
         Me.Label13.TabIndex = 32
         Me.Label13.Text = "VP Total"
         '
         'p4_vp_total_label
         '
-        Me.p4_vp_total_label.Location = New System.Drawing.Point(104, 30)
+        Me.p4_vp_total_label.Location = New System.Drawing.Point(82, 30)
         Me.p4_vp_total_label.Name = "p4_vp_total_label"
-        Me.p4_vp_total_label.Size = New System.Drawing.Size(30, 14)
+        Me.p4_vp_total_label.Size = New System.Drawing.Size(26, 14)
         Me.p4_vp_total_label.TabIndex = 33
         Me.p4_vp_total_label.Text = "0"
         '
@@ -432,15 +432,15 @@ Public Class Score1
         '
         Me.Label14.Location = New System.Drawing.Point(6, 44)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(96, 14)
+        Me.Label14.Size = New System.Drawing.Size(76, 14)
         Me.Label14.TabIndex = 34
         Me.Label14.Text = "VP Chips"
         '
         'p4_vp_chips_label
         '
-        Me.p4_vp_chips_label.Location = New System.Drawing.Point(104, 44)
+        Me.p4_vp_chips_label.Location = New System.Drawing.Point(82, 44)
         Me.p4_vp_chips_label.Name = "p4_vp_chips_label"
-        Me.p4_vp_chips_label.Size = New System.Drawing.Size(30, 14)
+        Me.p4_vp_chips_label.Size = New System.Drawing.Size(26, 14)
         Me.p4_vp_chips_label.TabIndex = 35
         Me.p4_vp_chips_label.Text = "0"
         '
@@ -448,15 +448,15 @@ Public Class Score1
         '
         Me.Label15.Location = New System.Drawing.Point(6, 58)
         Me.Label15.Name = "Label15"
-        Me.Label15.Size = New System.Drawing.Size(96, 14)
+        Me.Label15.Size = New System.Drawing.Size(76, 14)
         Me.Label15.TabIndex = 36
         Me.Label15.Text = "VP Buildings"
         '
         'p4_vp_buildings_label
         '
-        Me.p4_vp_buildings_label.Location = New System.Drawing.Point(104, 58)
+        Me.p4_vp_buildings_label.Location = New System.Drawing.Point(82, 58)
         Me.p4_vp_buildings_label.Name = "p4_vp_buildings_label"
-        Me.p4_vp_buildings_label.Size = New System.Drawing.Size(30, 14)
+        Me.p4_vp_buildings_label.Size = New System.Drawing.Size(26, 14)
         Me.p4_vp_buildings_label.TabIndex = 37
         Me.p4_vp_buildings_label.Text = "0"
         '
@@ -464,15 +464,15 @@ Public Class Score1
         '
         Me.Label16.Location = New System.Drawing.Point(6, 72)
         Me.Label16.Name = "Label16"
-        Me.Label16.Size = New System.Drawing.Size(96, 14)
+        Me.Label16.Size = New System.Drawing.Size(76, 14)
         Me.Label16.TabIndex = 38
-        Me.Label16.Text = "Goods/Doubloons"
+        Me.Label16.Text = "Tie-breaker"
         '
         'p4_tie_breaker_label
         '
-        Me.p4_tie_breaker_label.Location = New System.Drawing.Point(104, 72)
+        Me.p4_tie_breaker_label.Location = New System.Drawing.Point(82, 72)
         Me.p4_tie_breaker_label.Name = "p4_tie_breaker_label"
-        Me.p4_tie_breaker_label.Size = New System.Drawing.Size(30, 14)
+        Me.p4_tie_breaker_label.Size = New System.Drawing.Size(26, 14)
         Me.p4_tie_breaker_label.TabIndex = 39
         Me.p4_tie_breaker_label.Text = "0"
         '
@@ -489,7 +489,7 @@ Public Class Score1
         Me.groupbox5.Controls.Add(Me.p5_tie_breaker_label)
         Me.groupbox5.Location = New System.Drawing.Point(648, 8)
         Me.groupbox5.Name = "groupbox5"
-        Me.groupbox5.Size = New System.Drawing.Size(140, 90)
+        Me.groupbox5.Size = New System.Drawing.Size(112, 90)
         Me.groupbox5.TabIndex = 40
         Me.groupbox5.TabStop = False
         '
@@ -498,22 +498,22 @@ Public Class Score1
         Me.p5_name_label.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.p5_name_label.Location = New System.Drawing.Point(6, 14)
         Me.p5_name_label.Name = "p5_name_label"
-        Me.p5_name_label.Size = New System.Drawing.Size(128, 14)
+        Me.p5_name_label.Size = New System.Drawing.Size(100, 14)
         Me.p5_name_label.TabIndex = 41
         '
         'Label17
         '
         Me.Label17.Location = New System.Drawing.Point(6, 30)
         Me.Label17.Name = "Label17"
-        Me.Label17.Size = New System.Drawing.Size(96, 14)
+        Me.Label17.Size = New System.Drawing.Size(76, 14)
         Me.Label17.TabIndex = 42
         Me.Label17.Text = "VP Total"
         '
         'p5_vp_total_label
         '
-        Me.p5_vp_total_label.Location = New System.Drawing.Point(104, 30)
+        Me.p5_vp_total_label.Location = New System.Drawing.Point(82, 30)
         Me.p5_vp_total_label.Name = "p5_vp_total_label"
-        Me.p5_vp_total_label.Size = New System.Drawing.Size(30, 14)
+        Me.p5_vp_total_label.Size = New System.Drawing.Size(26, 14)
         Me.p5_vp_total_label.TabIndex = 43
         Me.p5_vp_total_label.Text = "0"
         '
@@ -521,15 +521,15 @@ Public Class Score1
         '
         Me.Label18.Location = New System.Drawing.Point(6, 44)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(96, 14)
+        Me.Label18.Size = New System.Drawing.Size(76, 14)
         Me.Label18.TabIndex = 44
         Me.Label18.Text = "VP Chips"
         '
         'p5_vp_chips_label
         '
-        Me.p5_vp_chips_label.Location = New System.Drawing.Point(104, 44)
+        Me.p5_vp_chips_label.Location = New System.Drawing.Point(82, 44)
         Me.p5_vp_chips_label.Name = "p5_vp_chips_label"
-        Me.p5_vp_chips_label.Size = New System.Drawing.Size(30, 14)
+        Me.p5_vp_chips_label.Size = New System.Drawing.Size(26, 14)
         Me.p5_vp_chips_label.TabIndex = 45
         Me.p5_vp_chips_label.Text = "0"
         '
@@ -537,15 +537,15 @@ Public Class Score1
         '
         Me.Label19.Location = New System.Drawing.Point(6, 58)
         Me.Label19.Name = "Label19"
-        Me.Label19.Size = New System.Drawing.Size(96, 14)
+        Me.Label19.Size = New System.Drawing.Size(76, 14)
         Me.Label19.TabIndex = 46
         Me.Label19.Text = "VP Buildings"
         '
         'p5_vp_buildings_label
         '
-        Me.p5_vp_buildings_label.Location = New System.Drawing.Point(104, 58)
+        Me.p5_vp_buildings_label.Location = New System.Drawing.Point(82, 58)
         Me.p5_vp_buildings_label.Name = "p5_vp_buildings_label"
-        Me.p5_vp_buildings_label.Size = New System.Drawing.Size(30, 14)
+        Me.p5_vp_buildings_label.Size = New System.Drawing.Size(26, 14)
         Me.p5_vp_buildings_label.TabIndex = 47
         Me.p5_vp_buildings_label.Text = "0"
         '
@@ -553,22 +553,22 @@ Public Class Score1
         '
         Me.Label20.Location = New System.Drawing.Point(6, 72)
         Me.Label20.Name = "Label20"
-        Me.Label20.Size = New System.Drawing.Size(96, 14)
+        Me.Label20.Size = New System.Drawing.Size(76, 14)
         Me.Label20.TabIndex = 48
-        Me.Label20.Text = "Goods/Doubloons"
+        Me.Label20.Text = "Tie-breaker"
         '
         'p5_tie_breaker_label
         '
-        Me.p5_tie_breaker_label.Location = New System.Drawing.Point(104, 72)
+        Me.p5_tie_breaker_label.Location = New System.Drawing.Point(82, 72)
         Me.p5_tie_breaker_label.Name = "p5_tie_breaker_label"
-        Me.p5_tie_breaker_label.Size = New System.Drawing.Size(30, 14)
+        Me.p5_tie_breaker_label.Size = New System.Drawing.Size(26, 14)
         Me.p5_tie_breaker_label.TabIndex = 49
         Me.p5_tie_breaker_label.Text = "0"
         '
         'Score1
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(860, 202)
+        Me.ClientSize = New System.Drawing.Size(800, 202)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.GroupBox3)
