@@ -42,10 +42,10 @@ Partial Public Class Form1
             indigo_points_shipa = shipa_array(3)
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipb" Then
-            indigo_points_shipb = shipa_array(3)
+            indigo_points_shipb = shipb_array(3)
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipc" Then
-            indigo_points_shipc = shipa_array(3)
+            indigo_points_shipc = shipc_array(3)
         End If
         ' Sugar, corn, tobacco and coffee repeat the indigo pattern. Each uses its own goods index
         ' and its own shipnum, available and full flags.
@@ -74,10 +74,10 @@ Partial Public Class Form1
             sugar_points_shipa = shipa_array(3)
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipb" Then
-            sugar_points_shipb = shipa_array(3)
+            sugar_points_shipb = shipb_array(3)
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipc" Then
-            sugar_points_shipc = shipa_array(3)
+            sugar_points_shipc = shipc_array(3)
         End If
         If corn_shipnum = 1 And corn_ship_available = True Then
             If shipa_array(3) >= goods_p3_array(2) Then
@@ -104,10 +104,10 @@ Partial Public Class Form1
             corn_points_shipa = shipa_array(3)
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipb" Then
-            corn_points_shipb = shipa_array(3)
+            corn_points_shipb = shipb_array(3)
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipc" Then
-            corn_points_shipc = shipa_array(3)
+            corn_points_shipc = shipc_array(3)
         End If
         If tobacco_shipnum = 1 And tobacco_ship_available = True Then
             If shipa_array(3) >= goods_p3_array(3) Then
@@ -134,10 +134,10 @@ Partial Public Class Form1
             tobacco_points_shipa = shipa_array(3)
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipb" Then
-            tobacco_points_shipb = shipa_array(3)
+            tobacco_points_shipb = shipb_array(3)
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipc" Then
-            tobacco_points_shipc = shipa_array(3)
+            tobacco_points_shipc = shipc_array(3)
         End If
         If coffee_shipnum = 1 And coffee_ship_available = True Then
             If shipa_array(3) >= goods_p3_array(4) Then
@@ -164,10 +164,10 @@ Partial Public Class Form1
             coffee_points_shipa = shipa_array(3)
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipb" Then
-            coffee_points_shipb = shipa_array(3)
+            coffee_points_shipb = shipb_array(3)
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipc" Then
-            coffee_points_shipc = shipa_array(3)
+            coffee_points_shipc = shipc_array(3)
         End If
         ' Wharf scores take every unit held with no room cap, because the wharf has no ship
         ' capacity. With 6 coffee held, coffee_points_wharf is 6.
@@ -411,10 +411,10 @@ Partial Public Class Form1
             indigo_points_shipa = shipa_array(3)
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipb" Then
-            indigo_points_shipb = shipa_array(3)
+            indigo_points_shipb = shipb_array(3)
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipc" Then
-            indigo_points_shipc = shipa_array(3)
+            indigo_points_shipc = shipc_array(3)
         End If
 
 		If sugar_shipnum = 1 And sugar_ship_available = True Then
@@ -444,10 +444,10 @@ Partial Public Class Form1
             sugar_points_shipa = shipa_array(3)
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipb" Then
-            sugar_points_shipb = shipa_array(3)
+            sugar_points_shipb = shipb_array(3)
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipc" Then
-            sugar_points_shipc = shipa_array(3)
+            sugar_points_shipc = shipc_array(3)
         End If
 
 
@@ -476,10 +476,10 @@ Partial Public Class Form1
             corn_points_shipa = shipa_array(3)
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipb" Then
-            corn_points_shipb = shipa_array(3)
+            corn_points_shipb = shipb_array(3)
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipc" Then
-            corn_points_shipc = shipa_array(3)
+            corn_points_shipc = shipc_array(3)
         End If
 
 		If tobacco_shipnum = 1 And tobacco_ship_available = True Then
@@ -507,10 +507,10 @@ Partial Public Class Form1
             tobacco_points_shipa = shipa_array(3)
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipb" Then
-            tobacco_points_shipb = shipa_array(3)
+            tobacco_points_shipb = shipb_array(3)
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipc" Then
-            tobacco_points_shipc = shipa_array(3)
+            tobacco_points_shipc = shipc_array(3)
         End If
 
 		If coffee_shipnum = 1 And coffee_ship_available = True Then
@@ -538,10 +538,10 @@ Partial Public Class Form1
             coffee_points_shipa = shipa_array(3)
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipb" Then
-            coffee_points_shipb = shipa_array(3)
+            coffee_points_shipb = shipb_array(3)
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipc" Then
-            coffee_points_shipc = shipa_array(3)
+            coffee_points_shipc = shipc_array(3)
         End If
 
 		' Uncapped wharf scores for the fourth player, using the same index order: 2 corn, 0
