@@ -48,9 +48,9 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        ' This search stops when counter1x reaches 16, so 411 is only recognised in slots 12 to
-        ' 15. The other bonus searches run up to slot 18.
-        Do Until finishedx = True Or counter1x = 16
+        ' This search stops when counter1x reaches 20, so 411 is recognised in slots 12 to
+        ' 19, the same range as the other bonus searches.
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p3_array(counter1x) = 411 Then
                 finishedx = True
                 found_buildingx = True
@@ -81,9 +81,9 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        ' Bonus search for 421, over slots 12 to 18. Slot 19 is never searched. When 421 is
-        ' absent, counter1x ends at 19 and nothing is added.
-        Do Until finishedx = True Or counter1x = 19
+        ' Bonus search for 421, over slots 12 to 19. When 421 is
+        ' absent, counter1x ends at 20 and nothing is added.
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p3_array(counter1x) = 421 Then
                 finishedx = True
                 found_buildingx = True
@@ -112,7 +112,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p3_array(counter1x) = 431 Then
                 finishedx = True
                 found_buildingx = True
@@ -123,7 +123,7 @@ Partial Public Class Form1
         If found_buildingx = True Then
             counter2x = 0
             counter3x = 0
-            If colonists_array(1) > 0 Then
+            If colonists_array(3) > 0 Then
                 ' Adds one point for each full group of three counted in colonists_array(3), which
                 ' is integer division by 3. For example, 8 gives 2. A bound of zero or less runs
                 ' the loop zero times and adds nothing.
@@ -144,7 +144,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p3_array(counter1x) = 441 Then
                 finishedx = True
                 found_buildingx = True
@@ -175,7 +175,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p3_array(counter1x) = 451 Then
                 finishedx = True
                 found_buildingx = True
@@ -184,7 +184,7 @@ Partial Public Class Form1
             End If
         Loop
         If found_buildingx = True Then
-            ' Unlike the 411 scan, this one stops at slot 15, so codes in slots 16 to 19 never
+            ' Like the 411 scan, this one covers all 20 slots, so codes in slots 16 to 19 also
             ' earn the 451 bonus.
             counter1x = 0
             Do
@@ -194,7 +194,7 @@ Partial Public Class Form1
                     vp_buildings_p3 = vp_buildings_p3 + 1
                 End If
                 counter1x = counter1x + 1
-            Loop Until counter1x = 16
+            Loop Until counter1x = 20
         End If
     End Sub
     ''' <summary>
@@ -225,7 +225,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 16
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p4_array(counter1x) = 411 Then
                 finishedx = True
                 found_buildingx = True
@@ -250,7 +250,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p4_array(counter1x) = 421 Then
                 finishedx = True
                 found_buildingx = True
@@ -276,7 +276,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p4_array(counter1x) = 431 Then
                 finishedx = True
                 found_buildingx = True
@@ -287,7 +287,7 @@ Partial Public Class Form1
         If found_buildingx = True Then
             counter2x = 0
             counter3x = 0
-            If colonists_array(1) > 0 Then
+            If colonists_array(4) > 0 Then
                 ' Player four's colonist count is held at index 4, and it is scored in groups of
                 ' three.
                 For counter1x = 1 To colonists_array(4)
@@ -307,7 +307,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p4_array(counter1x) = 441 Then
                 finishedx = True
                 found_buildingx = True
@@ -336,7 +336,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p4_array(counter1x) = 451 Then
                 finishedx = True
                 found_buildingx = True
@@ -351,7 +351,7 @@ Partial Public Class Form1
                     vp_buildings_p4 = vp_buildings_p4 + 1
                 End If
                 counter1x = counter1x + 1
-            Loop Until counter1x = 16
+            Loop Until counter1x = 20
         End If
     End Sub
     ''' <summary>
@@ -382,7 +382,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 16
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p5_array(counter1x) = 411 Then
                 finishedx = True
                 found_buildingx = True
@@ -407,7 +407,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p5_array(counter1x) = 421 Then
                 finishedx = True
                 found_buildingx = True
@@ -433,7 +433,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p5_array(counter1x) = 431 Then
                 finishedx = True
                 found_buildingx = True
@@ -444,7 +444,7 @@ Partial Public Class Form1
         If found_buildingx = True Then
             counter2x = 0
             counter3x = 0
-            If colonists_array(1) > 0 Then
+            If colonists_array(5) > 0 Then
                 ' Player five's colonist count is held at index 5, and it is scored in groups of
                 ' three.
                 For counter1x = 1 To colonists_array(5)
@@ -464,7 +464,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p5_array(counter1x) = 441 Then
                 finishedx = True
                 found_buildingx = True
@@ -493,7 +493,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do Until finishedx = True Or counter1x = 19
+        Do Until finishedx = True Or counter1x = 20
             If buildings_p5_array(counter1x) = 451 Then
                 finishedx = True
                 found_buildingx = True
@@ -508,7 +508,7 @@ Partial Public Class Form1
                     vp_buildings_p5 = vp_buildings_p5 + 1
                 End If
                 counter1x = counter1x + 1
-            Loop Until counter1x = 16
+            Loop Until counter1x = 20
         End If
     End Sub
     ''' <summary>

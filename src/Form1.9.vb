@@ -191,9 +191,9 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        ' Only slots 12 to 15 are searched for 411. When counter1x reaches 16 the loop ends
+        ' Slots 12 to 19 are searched for 411. When counter1x reaches 20 the loop ends
         ' without reading that slot, and found_buildingx stays False.
-        Do While finishedx = False And counter1x <> 16
+        Do While finishedx = False And counter1x <> 20
             If buildings_p1_array(counter1x) = 411 Then
                 finishedx = True
                 found_buildingx = True
@@ -219,9 +219,9 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        ' Slots 12 to 18 are searched for 421. Only the code ending in 1 sets the flag, so 420 in
+        ' Slots 12 to 19 are searched for 421. Only the code ending in 1 sets the flag, so 420 in
         ' a slot gives no bonus.
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p1_array(counter1x) = 421 Then
                 finishedx = True
                 found_buildingx = True
@@ -241,7 +241,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p1_array(counter1x) = 431 Then
                 finishedx = True
                 found_buildingx = True
@@ -275,7 +275,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p1_array(counter1x) = 441 Then
                 finishedx = True
                 found_buildingx = True
@@ -306,7 +306,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p1_array(counter1x) = 451 Then
                 finishedx = True
                 found_buildingx = True
@@ -315,9 +315,9 @@ Partial Public Class Form1
             End If
         Loop
         If found_buildingx = True Then
-            ' Only slots 0 to 15 are scanned, adding one point for each slot whose code is in this
+            ' Slots 0 to 19 are scanned, adding one point for each slot whose code is in this
             ' list.
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p1_array(counter1x) = 130 Or buildings_p1_array(counter1x) = 131 Or buildings_p1_array(counter1x) = 140 Or buildings_p1_array(counter1x) = 141 Or buildings_p1_array(counter1x) = 150 Or buildings_p1_array(counter1x) = 151 Or buildings_p1_array(counter1x) = 160 Or buildings_p1_array(counter1x) = 161 Or buildings_p1_array(counter1x) = 230 Or buildings_p1_array(counter1x) = 231 Or buildings_p1_array(counter1x) = 240 Or buildings_p1_array(counter1x) = 241 Or buildings_p1_array(counter1x) = 250 Or buildings_p1_array(counter1x) = 251 Or buildings_p1_array(counter1x) = 260 Or buildings_p1_array(counter1x) = 261 Or buildings_p1_array(counter1x) = 330 Or buildings_p1_array(counter1x) = 331 Or buildings_p1_array(counter1x) = 340 Or buildings_p1_array(counter1x) = 341 Or buildings_p1_array(counter1x) = 350 Or buildings_p1_array(counter1x) = 351 Or buildings_p1_array(counter1x) = 410 Or buildings_p1_array(counter1x) = 411 Or buildings_p1_array(counter1x) = 420 Or buildings_p1_array(counter1x) = 421 Or buildings_p1_array(counter1x) = 430 Or buildings_p1_array(counter1x) = 431 Or buildings_p1_array(counter1x) = 440 Or buildings_p1_array(counter1x) = 441 Or buildings_p1_array(counter1x) = 450 Or buildings_p1_array(counter1x) = 451 Or buildings_p1_array(counter1x) = 361 Then
                     vp_buildings_p1 = vp_buildings_p1 + 1
                 End If
@@ -357,7 +357,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 16
+        Do While finishedx = False And counter1x <> 20
             If buildings_p2_array(counter1x) = 411 Then
                 finishedx = True
                 found_buildingx = True
@@ -379,7 +379,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p2_array(counter1x) = 421 Then
                 finishedx = True
                 found_buildingx = True
@@ -397,7 +397,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p2_array(counter1x) = 431 Then
                 finishedx = True
                 found_buildingx = True
@@ -425,7 +425,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p2_array(counter1x) = 441 Then
                 finishedx = True
                 found_buildingx = True
@@ -453,7 +453,7 @@ Partial Public Class Form1
         finishedx = False
         counter1x = 12
         found_buildingx = False
-        Do While finishedx = False And counter1x <> 19
+        Do While finishedx = False And counter1x <> 20
             If buildings_p2_array(counter1x) = 451 Then
                 finishedx = True
                 found_buildingx = True
@@ -462,7 +462,7 @@ Partial Public Class Form1
             End If
         Loop
         If found_buildingx = True Then
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p2_array(counter1x) = 130 Or buildings_p2_array(counter1x) = 131 Or buildings_p2_array(counter1x) = 140 Or buildings_p2_array(counter1x) = 141 Or buildings_p2_array(counter1x) = 150 Or buildings_p2_array(counter1x) = 151 Or buildings_p2_array(counter1x) = 160 Or buildings_p2_array(counter1x) = 161 Or buildings_p2_array(counter1x) = 230 Or buildings_p2_array(counter1x) = 231 Or buildings_p2_array(counter1x) = 240 Or buildings_p2_array(counter1x) = 241 Or buildings_p2_array(counter1x) = 250 Or buildings_p2_array(counter1x) = 251 Or buildings_p2_array(counter1x) = 260 Or buildings_p2_array(counter1x) = 261 Or buildings_p2_array(counter1x) = 330 Or buildings_p2_array(counter1x) = 331 Or buildings_p2_array(counter1x) = 340 Or buildings_p2_array(counter1x) = 341 Or buildings_p2_array(counter1x) = 350 Or buildings_p2_array(counter1x) = 351 Or buildings_p2_array(counter1x) = 410 Or buildings_p2_array(counter1x) = 411 Or buildings_p2_array(counter1x) = 420 Or buildings_p2_array(counter1x) = 421 Or buildings_p2_array(counter1x) = 430 Or buildings_p2_array(counter1x) = 431 Or buildings_p2_array(counter1x) = 440 Or buildings_p2_array(counter1x) = 441 Or buildings_p2_array(counter1x) = 450 Or buildings_p2_array(counter1x) = 451 Or buildings_p2_array(counter1x) = 361 Then
                     vp_buildings_p2 = vp_buildings_p2 + 1
                 End If
