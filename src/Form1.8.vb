@@ -115,7 +115,7 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Like check_for_plantation, but a plantation also matches when its code is one below the
+    ''' Like check_for_plantation, but a plantation also matches when its code is one above the
     ''' query.
     ''' </summary>
     Sub check_for_plantation1(ByVal buildingquery)
@@ -123,10 +123,10 @@ Partial Public Class Form1
 
         If current_player = 1 Then
             For counter1 = 11 To 0 Step -1
-                ' For example, a query of 31 matches a plantation coded 30 or 31. A query of 30
-                ' matches 29 or 30.
+                ' For example, a query of 30 matches a plantation coded 30 or 31, so the unmanned
+                ' code also finds a manned plantation.
                 If plantations_p1_array(counter1) = buildingquery Or _
-                    plantations_p1_array(counter1) + 1 = buildingquery Then
+                    plantations_p1_array(counter1) = buildingquery + 1 Then
                     found_plantation = True
                     plantation_slot = counter1
                 End If
@@ -135,7 +135,7 @@ Partial Public Class Form1
         If current_player = 2 Then
             For counter1 = 11 To 0 Step -1
                 If plantations_p2_array(counter1) = buildingquery Or _
-                    plantations_p2_array(counter1) + 1 = buildingquery Then
+                    plantations_p2_array(counter1) = buildingquery + 1 Then
                     found_plantation = True
                     plantation_slot = counter1
                 End If
@@ -144,7 +144,7 @@ Partial Public Class Form1
         If current_player = 3 Then
             For counter1 = 11 To 0 Step -1
                 If plantations_p3_array(counter1) = buildingquery Or _
-                    plantations_p3_array(counter1) + 1 = buildingquery Then
+                    plantations_p3_array(counter1) = buildingquery + 1 Then
                     found_plantation = True
                     plantation_slot = counter1
                 End If
@@ -153,7 +153,7 @@ Partial Public Class Form1
         If current_player = 4 Then
             For counter1 = 11 To 0 Step -1
                 If plantations_p4_array(counter1) = buildingquery Or _
-                    plantations_p4_array(counter1) + 1 = buildingquery Then
+                    plantations_p4_array(counter1) = buildingquery + 1 Then
                     found_plantation = True
                     plantation_slot = counter1
                 End If
@@ -162,7 +162,7 @@ Partial Public Class Form1
         If current_player = 5 Then
             For counter1 = 11 To 0 Step -1
                 If plantations_p5_array(counter1) = buildingquery Or _
-                    plantations_p5_array(counter1) + 1 = buildingquery Then
+                    plantations_p5_array(counter1) = buildingquery + 1 Then
                     found_plantation = True
                     plantation_slot = counter1
                 End If
