@@ -107,7 +107,7 @@ Partial Public Class Form1
 
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)
-                If found_building = True Then
+                If found_plantation = True Then
                     chance_of_action(90)
                     If chance = True Then
                         role_choice = "mayor"
@@ -118,7 +118,7 @@ Partial Public Class Form1
 
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)
-                If found_building = False Then
+                If found_plantation = False Then
                     chance_of_action(90)
                     If chance = True Then
                         role_choice = "builder"

@@ -81,11 +81,11 @@ Partial Public Class Form1
                     need_to_choose_random = False
                 End If
             End If
-            ' The two turn-2 blocks test found_building in opposite ways, so at most one of them
+            ' The two turn-2 blocks test found_plantation in opposite ways, so at most one of them
             ' can set the choice.
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)        'Corn
-                If found_building = True Then
+                If found_plantation = True Then
                     chance_of_action(90)
                     If chance = True Then
                         role_choice = "mayor"
@@ -95,7 +95,7 @@ Partial Public Class Form1
             End If
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)        'Corn
-                If found_building = False Then
+                If found_plantation = False Then
                     chance_of_action(90)
                     If chance = True Then
                         role_choice = "builder"

@@ -110,11 +110,11 @@ Partial Public Class Form1
             End If
 
             'RANDOMLY CHOOSE MAYOR *IF* YOU CHOOSE THE SETTLER ON TURN 1 AND YOU FOUND
-            'A BUILDING SLOT AREADY
+            'A CORN PLANTATION AREADY
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)
 
-                If found_building = True Then
+                If found_plantation = True Then
                     chance_of_action(90)
 
                     If chance = True Then
@@ -127,11 +127,11 @@ Partial Public Class Form1
             End If
 
             'RANDOMLY CHOOSE BUILDER *IF* YOU CHOOSE THE SETTLER ON TURN 1 AND YOU DIDN'T
-            'FIND A BUILDING SLOT AREADY
+            'FIND A CORN PLANTATION AREADY
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)
 
-                If found_building = False Then
+                If found_plantation = False Then
                     chance_of_action(90)
 
                     If chance = True Then

@@ -123,22 +123,22 @@ Partial Public Class Form1
 
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)
-                If found_building = True Then 'player got a building on the previous settler round
+                If found_plantation = True Then 'player got a corn plantation on the previous settler round
                     chance_of_action(90)
                     If chance = True Then
-                        role_choice = "mayor" 'player usually chooses Mayor on 2nd round if their settler got a building
+                        role_choice = "mayor" 'player usually chooses Mayor on 2nd round if their settler got a corn plantation
                         need_to_choose_random = False
                     End If
                 End If
             End If
-            ' Both turn-2 blocks run only after a Settler turn. The found_building test makes them
+            ' Both turn-2 blocks run only after a Settler turn. The found_plantation test makes them
             ' exclusive, so at most one of Mayor or Builder is picked here.
             If turn_number = 2 And previous_role = "settler" And need_to_choose_random = True Then
                 check_for_plantation(30)
-                If found_building = False Then 'player did not get a building on the previous settler round
+                If found_plantation = False Then 'player did not get a corn plantation on the previous settler round
                     chance_of_action(90)
                     If chance = True Then
-                        role_choice = "builder" 'player usually chooses Builder on 2nd round if their settler did not get a building
+                        role_choice = "builder" 'player usually chooses Builder on 2nd round if their settler did not get a corn plantation
                         need_to_choose_random = False
                     End If
                 End If
