@@ -472,7 +472,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 plantation_available_array(tempinteger) = 0
                 infobox_building1(p2_name & "'s Hospice has granted a colonist " & "for their plantation.", 231)
-                colonists_array(1) = colonists_array(1) + 1
+                colonists_array(2) = colonists_array(2) + 1
                 p2_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -480,7 +480,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 plantation_available_array(tempinteger) = 0
                 infobox_building1(p2_name & "'s Hospice has granted a colonist " & "for their plantation. Since there were no colonists " & "left in the bank, you were given one from the ship.", 231)
-                colonists_array(1) = colonists_array(1) + 1
+                colonists_array(2) = colonists_array(2) + 1
                 p2_ai_done = True
             Else
                 plantations_p2_array(num_plantations_p2) = plant_type
@@ -512,7 +512,7 @@ Partial Public Class Form1
                 ' every branch.
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 infobox_building1(p2_name & "'s Hospice has granted a colonist " & "for their Quarry.", 231)
-                colonists_array(1) = colonists_array(1) + 1
+                colonists_array(2) = colonists_array(2) + 1
                 p2_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -520,7 +520,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 infobox_building1(p2_name & "'s Hospice has granted a colonist " & "for their Quarry. Since there were no colonists " & "left in the bank, you were given one from the ship.", 231)
-                colonists_array(1) = colonists_array(1) + 1
+                colonists_array(2) = colonists_array(2) + 1
                 p2_ai_done = True
             Else
                 plantations_p2_array(num_plantations_p2) = 60
@@ -659,7 +659,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 plantation_available_array(tempinteger) = 0
                 infobox_building1(p3_name & "'s Hospice has granted a colonist " & "for their plantation.", 231)
-                colonists_array(2) = colonists_array(2) + 1
+                colonists_array(3) = colonists_array(3) + 1
                 p3_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -667,7 +667,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 plantation_available_array(tempinteger) = 0
                 infobox_building1(p3_name & "'s Hospice has granted a colonist " & "for their plantation. Since there were no colonists " & "left in the bank, you were given one from the ship.", 231)
-                colonists_array(2) = colonists_array(2) + 1
+                colonists_array(3) = colonists_array(3) + 1
                 p3_ai_done = True
             Else
                 plantations_p3_array(num_plantations_p3) = plant_type
@@ -696,7 +696,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 infobox_building1(p3_name & "'s Hospice has granted a colonist " & "for their Quarry.", 231)
-                colonists_array(2) = colonists_array(2) + 1
+                colonists_array(3) = colonists_array(3) + 1
                 p3_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -704,7 +704,7 @@ Partial Public Class Form1
                 update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 infobox_building1(p3_name & "'s Hospice has granted a colonist " & "for their Quarry. Since there were no colonists " & "left in the bank, you were given one from the ship.", 231)
-                colonists_array(2) = colonists_array(2) + 1
+                colonists_array(3) = colonists_array(3) + 1
                 p3_ai_done = True
             Else
                 plantations_p3_array(num_plantations_p3) = 60

@@ -91,7 +91,7 @@ Partial Public Class Form1
                 ' cannot be chosen again.
                 plantation_available_array(tempinteger) = 0
                 Call infobox_building1(p4_name & "'s Hospice has granted a colonist for their plantation.", 231)
-                colonists_array(3) += 1
+                colonists_array(4) += 1
                 p4_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -101,7 +101,7 @@ Partial Public Class Form1
                 ' This message only appears when the bank is empty and the ship still has a
                 ' colonist.
                 Call infobox_building1(p4_name & "'s Hospice has granted a colonist for their plantation. Since there were no colonists left in the bank, you were given one from the ship.", 231)
-                colonists_array(3) += 1
+                colonists_array(4) += 1
                 p4_ai_done = True
             Else
                 ' With no colonist in the bank or on the ship, the plantation is stored unmanned
@@ -133,7 +133,7 @@ Partial Public Class Form1
                 Call update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 Call infobox_building1(p4_name & "'s Hospice has granted a colonist for their Quarry.", 231)
-                colonists_array(3) += 1
+                colonists_array(4) += 1
                 p4_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -141,7 +141,7 @@ Partial Public Class Form1
                 Call update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 Call infobox_building1(p4_name & "'s Hospice has granted a colonist for their Quarry. Since there were no colonists left in the bank, you were given one from the ship.", 231)
-                colonists_array(3) += 1
+                colonists_array(4) += 1
                 p4_ai_done = True
             Else
                 plantations_p4_array(num_plantations_p4) = 60
@@ -270,7 +270,7 @@ Partial Public Class Form1
                 Call update_num_plantations()
                 plantation_available_array(tempinteger) = 0
                 Call infobox_building1(p5_name & "'s Hospice has granted a colonist for their plantation.", 231)
-                colonists_array(4) += 1
+                colonists_array(5) += 1
                 p5_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -278,7 +278,7 @@ Partial Public Class Form1
                 Call update_num_plantations()
                 plantation_available_array(tempinteger) = 0
                 Call infobox_building1(p5_name & "'s Hospice has granted a colonist for their plantation. Since there were no colonists left in the bank, you were given one from the ship.", 231)
-                colonists_array(4) += 1
+                colonists_array(5) += 1
                 p5_ai_done = True
             Else
                 plantations_p5_array(num_plantations_p5) = plant_type
@@ -308,7 +308,7 @@ Partial Public Class Form1
                 Call update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 Call infobox_building1(p5_name & "'s Hospice has granted a colonist for their Quarry.", 231)
-                colonists_array(4) += 1
+                colonists_array(5) += 1
                 p5_ai_done = True
             ElseIf colonists_ship_num > 0 Then
                 colonists_ship_num = colonists_ship_num - 1
@@ -316,7 +316,7 @@ Partial Public Class Form1
                 Call update_num_plantations()
                 goods_bank_array(5) = goods_bank_array(5) - 1
                 Call infobox_building1(p5_name & "'s Hospice has granted a colonist for their Quarry. Since there were no colonists left in the bank, you were given one from the ship.", 231)
-                colonists_array(4) += 1
+                colonists_array(5) += 1
                 p5_ai_done = True
             Else
                 plantations_p5_array(num_plantations_p5) = 60
