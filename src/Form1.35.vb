@@ -458,7 +458,7 @@ Partial Public Class Form1
         'build wharf if available
         If p2_ai_done = False Then
             build_available_slot = 17
-            build_number = 361
+            build_number = 360
             build_cost = 9
             determine_if_buyable3(build_available_slot, build_number, build_cost)
             If buyable = True Then

@@ -603,7 +603,7 @@ Partial Public Class Form1
         If p5_ai_done = False Then
             'look for wharf
             build_available_slot = 17
-            build_number = 361
+            build_number = 360
             build_cost = 9
             determine_if_buyable3(build_available_slot, build_number, build_cost)
             If buyable = True Then
