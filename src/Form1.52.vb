@@ -1058,7 +1058,7 @@ Partial Public Class Form1
                                     ' Same +2 as the prompt figure.
                                     If found_building = True Then
                                         counter3 = counter3 + 2
-                                        Call infobox_building1("Your manned Large Market gave you +2 doubloons for your indigo sale.", 131)
+                                        Call infobox_building1("Your manned Large Market gave you +2 doubloons for your indigo sale.", 251)
                                     End If
 
 
