@@ -89,7 +89,7 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Adds one point to city_hall_score for each of the current player's slots 0 to 15 whose code
+    ''' Adds one point to city_hall_score for each of the current player's slots 0 to 19 whose code
     ''' is in the list. The score is not cleared first, so the caller must reset it before each
     ''' call. A current_player outside 1 to 5 adds nothing.
     ''' </summary>
@@ -97,7 +97,7 @@ Partial Public Class Form1
 
 
         If current_player = 1 Then
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p1_array(counter1x) = 130 Or buildings_p1_array(counter1x) = 131 Or buildings_p1_array(counter1x) = 140 Or buildings_p1_array(counter1x) = 141 Or buildings_p1_array(counter1x) = 150 Or buildings_p1_array(counter1x) = 151 Or buildings_p1_array(counter1x) = 160 Or buildings_p1_array(counter1x) = 161 Or buildings_p1_array(counter1x) = 230 Or buildings_p1_array(counter1x) = 231 Or buildings_p1_array(counter1x) = 240 Or buildings_p1_array(counter1x) = 241 Or buildings_p1_array(counter1x) = 250 Or buildings_p1_array(counter1x) = 251 Or buildings_p1_array(counter1x) = 260 Or buildings_p1_array(counter1x) = 261 Or buildings_p1_array(counter1x) = 330 Or buildings_p1_array(counter1x) = 331 Or buildings_p1_array(counter1x) = 340 Or buildings_p1_array(counter1x) = 341 Or buildings_p1_array(counter1x) = 350 Or buildings_p1_array(counter1x) = 351 Or buildings_p1_array(counter1x) = 410 Or buildings_p1_array(counter1x) = 411 Or buildings_p1_array(counter1x) = 420 Or buildings_p1_array(counter1x) = 421 Or buildings_p1_array(counter1x) = 430 Or buildings_p1_array(counter1x) = 431 Or buildings_p1_array(counter1x) = 440 Or buildings_p1_array(counter1x) = 441 Or buildings_p1_array(counter1x) = 450 Or buildings_p1_array(counter1x) = 451 Or buildings_p1_array(counter1x) = 361 Then
                     city_hall_score = city_hall_score + 1
                 End If
@@ -105,7 +105,7 @@ Partial Public Class Form1
         End If
 
         If current_player = 2 Then
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p2_array(counter1x) = 130 Or buildings_p2_array(counter1x) = 131 Or buildings_p2_array(counter1x) = 140 Or buildings_p2_array(counter1x) = 141 Or buildings_p2_array(counter1x) = 150 Or buildings_p2_array(counter1x) = 151 Or buildings_p2_array(counter1x) = 160 Or buildings_p2_array(counter1x) = 161 Or buildings_p2_array(counter1x) = 230 Or buildings_p2_array(counter1x) = 231 Or buildings_p2_array(counter1x) = 240 Or buildings_p2_array(counter1x) = 241 Or buildings_p2_array(counter1x) = 250 Or buildings_p2_array(counter1x) = 251 Or buildings_p2_array(counter1x) = 260 Or buildings_p2_array(counter1x) = 261 Or buildings_p2_array(counter1x) = 330 Or buildings_p2_array(counter1x) = 331 Or buildings_p2_array(counter1x) = 340 Or buildings_p2_array(counter1x) = 341 Or buildings_p2_array(counter1x) = 350 Or buildings_p2_array(counter1x) = 351 Or buildings_p2_array(counter1x) = 410 Or buildings_p2_array(counter1x) = 411 Or buildings_p2_array(counter1x) = 420 Or buildings_p2_array(counter1x) = 421 Or buildings_p2_array(counter1x) = 430 Or buildings_p2_array(counter1x) = 431 Or buildings_p2_array(counter1x) = 440 Or buildings_p2_array(counter1x) = 441 Or buildings_p2_array(counter1x) = 450 Or buildings_p2_array(counter1x) = 451 Or buildings_p2_array(counter1x) = 361 Then
                     city_hall_score = city_hall_score + 1
                 End If
@@ -113,7 +113,7 @@ Partial Public Class Form1
         End If
 
         If current_player = 3 Then
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p3_array(counter1x) = 130 Or buildings_p3_array(counter1x) = 131 Or buildings_p3_array(counter1x) = 140 Or buildings_p3_array(counter1x) = 141 Or buildings_p3_array(counter1x) = 150 Or buildings_p3_array(counter1x) = 151 Or buildings_p3_array(counter1x) = 160 Or buildings_p3_array(counter1x) = 161 Or buildings_p3_array(counter1x) = 230 Or buildings_p3_array(counter1x) = 231 Or buildings_p3_array(counter1x) = 240 Or buildings_p3_array(counter1x) = 241 Or buildings_p3_array(counter1x) = 250 Or buildings_p3_array(counter1x) = 251 Or buildings_p3_array(counter1x) = 260 Or buildings_p3_array(counter1x) = 261 Or buildings_p3_array(counter1x) = 330 Or buildings_p3_array(counter1x) = 331 Or buildings_p3_array(counter1x) = 340 Or buildings_p3_array(counter1x) = 341 Or buildings_p3_array(counter1x) = 350 Or buildings_p3_array(counter1x) = 351 Or buildings_p3_array(counter1x) = 410 Or buildings_p3_array(counter1x) = 411 Or buildings_p3_array(counter1x) = 420 Or buildings_p3_array(counter1x) = 421 Or buildings_p3_array(counter1x) = 430 Or buildings_p3_array(counter1x) = 431 Or buildings_p3_array(counter1x) = 440 Or buildings_p3_array(counter1x) = 441 Or buildings_p3_array(counter1x) = 450 Or buildings_p3_array(counter1x) = 451 Or buildings_p3_array(counter1x) = 361 Then
                     city_hall_score = city_hall_score + 1
                 End If
@@ -121,7 +121,7 @@ Partial Public Class Form1
         End If
 
         If current_player = 4 Then
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p4_array(counter1x) = 130 Or buildings_p4_array(counter1x) = 131 Or buildings_p4_array(counter1x) = 140 Or buildings_p4_array(counter1x) = 141 Or buildings_p4_array(counter1x) = 150 Or buildings_p4_array(counter1x) = 151 Or buildings_p4_array(counter1x) = 160 Or buildings_p4_array(counter1x) = 161 Or buildings_p4_array(counter1x) = 230 Or buildings_p4_array(counter1x) = 231 Or buildings_p4_array(counter1x) = 240 Or buildings_p4_array(counter1x) = 241 Or buildings_p4_array(counter1x) = 250 Or buildings_p4_array(counter1x) = 251 Or buildings_p4_array(counter1x) = 260 Or buildings_p4_array(counter1x) = 261 Or buildings_p4_array(counter1x) = 330 Or buildings_p4_array(counter1x) = 331 Or buildings_p4_array(counter1x) = 340 Or buildings_p4_array(counter1x) = 341 Or buildings_p4_array(counter1x) = 350 Or buildings_p4_array(counter1x) = 351 Or buildings_p4_array(counter1x) = 410 Or buildings_p4_array(counter1x) = 411 Or buildings_p4_array(counter1x) = 420 Or buildings_p4_array(counter1x) = 421 Or buildings_p4_array(counter1x) = 430 Or buildings_p4_array(counter1x) = 431 Or buildings_p4_array(counter1x) = 440 Or buildings_p4_array(counter1x) = 441 Or buildings_p4_array(counter1x) = 450 Or buildings_p4_array(counter1x) = 451 Or buildings_p4_array(counter1x) = 361 Then
                     city_hall_score = city_hall_score + 1
                 End If
@@ -130,7 +130,7 @@ Partial Public Class Form1
 
 
         If current_player = 5 Then
-            For counter1x = 0 To 15
+            For counter1x = 0 To 19
                 If buildings_p5_array(counter1x) = 130 Or buildings_p5_array(counter1x) = 131 Or buildings_p5_array(counter1x) = 140 Or buildings_p5_array(counter1x) = 141 Or buildings_p5_array(counter1x) = 150 Or buildings_p5_array(counter1x) = 151 Or buildings_p5_array(counter1x) = 160 Or buildings_p5_array(counter1x) = 161 Or buildings_p5_array(counter1x) = 230 Or buildings_p5_array(counter1x) = 231 Or buildings_p5_array(counter1x) = 240 Or buildings_p5_array(counter1x) = 241 Or buildings_p5_array(counter1x) = 250 Or buildings_p5_array(counter1x) = 251 Or buildings_p5_array(counter1x) = 260 Or buildings_p5_array(counter1x) = 261 Or buildings_p5_array(counter1x) = 330 Or buildings_p5_array(counter1x) = 331 Or buildings_p5_array(counter1x) = 340 Or buildings_p5_array(counter1x) = 341 Or buildings_p5_array(counter1x) = 350 Or buildings_p5_array(counter1x) = 351 Or buildings_p5_array(counter1x) = 410 Or buildings_p5_array(counter1x) = 411 Or buildings_p5_array(counter1x) = 420 Or buildings_p5_array(counter1x) = 421 Or buildings_p5_array(counter1x) = 430 Or buildings_p5_array(counter1x) = 431 Or buildings_p5_array(counter1x) = 440 Or buildings_p5_array(counter1x) = 441 Or buildings_p5_array(counter1x) = 450 Or buildings_p5_array(counter1x) = 451 Or buildings_p5_array(counter1x) = 361 Then
                     city_hall_score = city_hall_score + 1
                 End If
