@@ -82,11 +82,17 @@ Public Class Confirmbuilding2
 #End Region
 
     ' Yes and No close the box through their DialogResult. Any other way of closing, such as
-    ' the X, leaves Cancel, which counts as No.
+    ' the X, leaves Cancel (None under Mono), which counts as No.
     Public ReadOnly Property yes_clicked() As Boolean
         Get
             Return Me.DialogResult = System.Windows.Forms.DialogResult.Yes
         End Get
     End Property
+
+    ' Mono keeps the last DialogResult when the box is shown again, so each showing starts
+    ' from None; a Yes given earlier would otherwise answer an X close.
+    Private Sub Confirmbuilding2_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Me.Visible Then Me.DialogResult = System.Windows.Forms.DialogResult.None
+    End Sub
 
 End Class
