@@ -311,11 +311,12 @@ Partial Public Class Form1
             p5_dumped = False
         End If
 
-        ' finished and counter1 are shared form fields that the dumping routines also reset and
-        ' set, so their values after each call steer this loop.
-        finished = False
+        ' The dumping routines use the shared finished flag for their own loops, so this loop
+        ' leaves with Exit Do. Each seat dumps as current_player, which they read; the role
+        ' chooser is current_player again afterwards.
         current_player_captain = current_player
-        Do Until finished = True
+        Do
+            current_player = current_player_captain
             'p1 dumping
             If current_player_captain = 1 Then
                 ' p1_dumped is not set here, so the loop can only end once it becomes True
@@ -344,7 +345,7 @@ Partial Public Class Form1
                 p5_dumped = True
             End If
             If p1_dumped = True And p2_dumped = True And p3_dumped = True And p4_dumped = True And p5_dumped = True Then
-                finished = True
+                Exit Do
             Else
                 ' After the last seat, the entry at the current seat plus one holds 9 and the turn
                 ' wraps to player 1.
@@ -356,6 +357,7 @@ Partial Public Class Form1
 
             End If
         Loop
+        current_player = current_role_chooser
 
         'if any ship is full, send goods to market
         update_ship_cargo()
