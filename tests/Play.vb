@@ -15,7 +15,7 @@ Public Class Play
     ' The type name and Label1 text of every box answered, in order.
     Public seen As New List(Of String)
     Private WithEvents clicker As New System.Windows.Forms.Timer()
-    Private last_box As Form
+    Private answering As Boolean
 
     ' Runs body on the UI thread and returns when it ends, passing on any failure.
     Public Shared Sub Run(ByVal body As Action(Of Play))
@@ -72,23 +72,28 @@ Public Class Play
     End Sub
 
     Private Sub clicker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles clicker.Tick
-        For Each box As Form In Application.OpenForms
-            If box.Visible And box.Modal And box IsNot game Then
-                If box Is last_box And box.DialogResult <> DialogResult.None Then
-                    Exit Sub
-                End If
-                last_box = box
-                Dim text As Control() = box.Controls.Find("Label1", True)
-                seen.Add(box.GetType().Name & ": " & If(text.Length > 0, text(0).Text, ""))
-                Dim answer As Object = If(answers.Count > 0, answers.Dequeue(), "OK")
-                If TypeOf answer Is Action(Of Form) Then
-                    CType(answer, Action(Of Form))(box)
-                Else
-                    Click(box, answer)
-                End If
-                Exit Sub
-            End If
+        ' The last box open is the topmost: a message box that a dialog shows comes after it.
+        Dim box As Form = Nothing
+        For Each open As Form In Application.OpenForms
+            If open.Visible And open.Modal And open IsNot game Then box = open
         Next
+        If box Is Nothing Or answering Then
+            Exit Sub
+        End If
+        Dim text As Control() = box.Controls.Find("Label1", True)
+        seen.Add(box.GetType().Name & ": " & If(text.Length > 0, text(0).Text, ""))
+        Dim answer As Object = If(answers.Count > 0, answers.Dequeue(), "OK")
+        ' The answer runs once this Tick has returned: Mono fires no Tick while one runs, so a
+        ' box that the answer opens (a refusal's MsgBox) would never be answered.
+        answering = True
+        box.BeginInvoke(New MethodInvoker(Sub()
+                                              answering = False
+                                              If TypeOf answer Is Action(Of Form) Then
+                                                  CType(answer, Action(Of Form))(box)
+                                              Else
+                                                  Click(box, answer)
+                                              End If
+                                          End Sub))
     End Sub
 
     ' Clicks the button with this text on a box, or closes it and fails the test if it has none.
