@@ -259,7 +259,7 @@ Partial Public Class Form1
                 buildings_p1_array(counter1) = 241 Or buildings_p1_array(counter1) = 251 Or buildings_p1_array(counter1) = 261 Or _
                 buildings_p1_array(counter1) = 311 Or buildings_p1_array(counter1) = 321 Or buildings_p1_array(counter1) = 331 Or _
                 buildings_p1_array(counter1) = 341 Or buildings_p1_array(counter1) = 351 Or buildings_p1_array(counter1) = 361 Or _
-                buildings_p1_array(counter1) = 411 Or buildings_p1_array(counter1) = 421 Or _
+                buildings_p1_array(counter1) = 411 Or buildings_p1_array(counter1) = 421 Or buildings_p1_array(counter1) = 431 Or _
                 buildings_p1_array(counter1) = 441 Or buildings_p1_array(counter1) = 451 Then
 
                 colonists_array(1) = colonists_array(1) + 1
@@ -320,7 +320,7 @@ Partial Public Class Form1
                 buildings_p2_array(counter1) = 241 Or buildings_p2_array(counter1) = 251 Or buildings_p2_array(counter1) = 261 Or _
                 buildings_p2_array(counter1) = 311 Or buildings_p2_array(counter1) = 321 Or buildings_p2_array(counter1) = 331 Or _
                 buildings_p2_array(counter1) = 341 Or buildings_p2_array(counter1) = 351 Or buildings_p2_array(counter1) = 361 Or _
-                buildings_p2_array(counter1) = 411 Or buildings_p2_array(counter1) = 421 Or _
+                buildings_p2_array(counter1) = 411 Or buildings_p2_array(counter1) = 421 Or buildings_p2_array(counter1) = 431 Or _
                 buildings_p2_array(counter1) = 441 Or buildings_p2_array(counter1) = 451 Then
 
                 colonists_array(2) = colonists_array(2) + 1
@@ -376,7 +376,7 @@ Partial Public Class Form1
                 buildings_p3_array(counter1) = 241 Or buildings_p3_array(counter1) = 251 Or buildings_p3_array(counter1) = 261 Or _
                 buildings_p3_array(counter1) = 311 Or buildings_p3_array(counter1) = 321 Or buildings_p3_array(counter1) = 331 Or _
                 buildings_p3_array(counter1) = 341 Or buildings_p3_array(counter1) = 351 Or buildings_p3_array(counter1) = 361 Or _
-                buildings_p3_array(counter1) = 411 Or buildings_p3_array(counter1) = 421 Or _
+                buildings_p3_array(counter1) = 411 Or buildings_p3_array(counter1) = 421 Or buildings_p3_array(counter1) = 431 Or _
                 buildings_p3_array(counter1) = 441 Or buildings_p3_array(counter1) = 451 Then
 
                 colonists_array(3) = colonists_array(3) + 1

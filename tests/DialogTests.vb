@@ -2,11 +2,6 @@ Imports System.Collections.Generic
 
 Public Class DialogTests
 
-    ' A player's click on a picture: raises its Click event, so the handler Form1 wires runs.
-    Private Shared Sub ClickOn(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub Choosing_a_role_asks_Yes_or_No_first()
         Play.Run(Sub(p)
@@ -18,7 +13,7 @@ Public Class DialogTests
                      Dim gold As Integer = p.game.gold_p1
 
                      p.Answer("No")
-                     ClickOn(p.game.role_settler_pic)
+                     Play.ClickOn(p.game.role_settler_pic)
                      Assert.StartsWith("Confirmrole: You chose the Settler (and the 2 doubloons on it)", p.seen(p.seen.Count - 1))
                      Assert.True(p.game.p1_choosing_role)
                      Assert.False(p.game.settler_round)
@@ -27,7 +22,7 @@ Public Class DialogTests
                      Assert.Equal(gold, p.game.gold_p1)
 
                      p.Answer("Yes")
-                     ClickOn(p.game.role_settler_pic)
+                     Play.ClickOn(p.game.role_settler_pic)
                      Assert.False(p.game.p1_choosing_role)
                      Assert.True(p.game.settler_round)
                      Assert.False(p.game.role_settler_pic.Visible)
@@ -72,7 +67,7 @@ Public Class DialogTests
                      Dim boxes As Form() = {p.game.infonopic_form, p.game.inforole_form, p.game.infoplant_form, p.game.infobuilding1_form, p.game.infobuilding2_form}
                      ' The Settler card, clicked while no role is being chosen, describes itself.
                      Dim shows As Action() = {Sub() p.game.infobox_nopic("a"),
-                                              Sub() ClickOn(p.game.role_settler_pic),
+                                              Sub() Play.ClickOn(p.game.role_settler_pic),
                                               Sub() p.game.infobox_plant("b", 10),
                                               Sub() p.game.infobox_building1("c", 111),
                                               Sub() p.game.infobox_building2("d", 410)}

@@ -96,6 +96,11 @@ Public Class Play
                                           End Sub))
     End Sub
 
+    ' A player's click on a picture or label: raises its Click event, so the handler Form1 wires runs.
+    Public Shared Sub ClickOn(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
     ' Clicks the button with this text on a box, or closes it and fails the test if it has none.
     Public Shared Sub Click(ByVal box As Control, ByVal text As String)
         For Each c As Control In box.Controls

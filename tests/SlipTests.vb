@@ -26,6 +26,22 @@ Public Class SlipTests
     End Sub
 
     <Fact>
+    Public Sub Colonist_placed_on_a_Fortress_still_counts()
+        Play.Run(Sub(p)
+                     NewGame(p, 3)
+                     p.game.mayor_round = True
+                     p.game.current_player = 1
+                     p.game.buildings_p1_array(12) = 430
+                     p.game.idle_colonists_array(1) = 1
+                     p.game.update_all_labels()
+                     Play.ClickOn(p.game.build_p1_slot13)
+                     Assert.Equal(431, p.game.buildings_p1_array(12))
+                     Assert.Equal(0, p.game.idle_colonists_array(1))
+                     Assert.Equal(1, p.game.colonists_array(1))
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Fortress_of_player_3_scores_with_player_1_holding_no_colonists()
         Play.Run(Sub(p)
                      NewGame(p, 3)
