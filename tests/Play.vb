@@ -15,7 +15,7 @@ Public Class Play
     ' The type name and Label1 text of every box answered, in order.
     Public seen As New List(Of String)
     Private WithEvents clicker As New System.Windows.Forms.Timer()
-    Private last_box As Form
+    Private last_box As IntPtr
 
     ' Runs body on the UI thread and returns when it ends, passing on any failure.
     Public Shared Sub Run(ByVal body As Action(Of Play))
@@ -74,10 +74,10 @@ Public Class Play
     Private Sub clicker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles clicker.Tick
         For Each box As Form In Application.OpenForms
             If box.Visible And box.Modal And box IsNot game Then
-                If box Is last_box And box.DialogResult <> DialogResult.None Then
+                If box.Handle = last_box And box.DialogResult <> DialogResult.None Then
                     Exit Sub
                 End If
-                last_box = box
+                last_box = box.Handle
                 Dim text As Control() = box.Controls.Find("Label1", True)
                 seen.Add(box.GetType().Name & ": " & If(text.Length > 0, text(0).Text, ""))
                 Dim answer As Object = If(answers.Count > 0, answers.Dequeue(), "OK")
