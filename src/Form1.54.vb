@@ -78,7 +78,7 @@ Partial Public Class Form1
                                     check_for_building(251)
                                     If found_building = True Then
                                         counter3 = counter3 + 2
-                                        infobox_building1("Your manned Large Market gave you +2 doubloons for your coffee sale.", 131)
+                                        infobox_building1("Your manned Large Market gave you +2 doubloons for your coffee sale.", 251)
                                     End If
 
                                     ' Picks singular or plural wording for the message; the amount
@@ -106,6 +106,7 @@ Partial Public Class Form1
                                     ' loop ends without a sale.
                                     If counter1 = 4 Then
                                         finished = True
+                                        counter3 = 0
                                         MsgBox("The Trading House is full. You cannot trade. Your turn is over.")
                                     End If
                                 End If
