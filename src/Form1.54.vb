@@ -106,6 +106,7 @@ Partial Public Class Form1
                                     ' loop ends without a sale.
                                     If counter1 = 4 Then
                                         finished = True
+                                        counter3 = 0
                                         MsgBox("The Trading House is full. You cannot trade. Your turn is over.")
                                     End If
                                 End If
