@@ -1,14 +1,7 @@
-Imports System.Reflection
-
 ' Jobs 3-6 and 11-13 of JOBS.md: new game and Start, role choice, settler, mayor, prospector,
 ' the computer players' turns and the end of a round. Player 1 sits in seat 1, so it is the
 ' first governor.
 Public Class JobTests1
-
-    ' Clicks a picture or label the way the mouse does, through its Click handler.
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
 
     ' Game > Setup's player count, Game > New, Start Game.
     Private Shared Sub NewGame(ByVal p As Play, ByVal players As Integer)
@@ -38,7 +31,7 @@ Public Class JobTests1
         Dim g As PuertoRico.Form1 = p.game
         Agree(p)
         If g.settler_round And g.current_player = 1 And Not g.p1_chose_plantation And Not g.next_turn_button.Visible Then
-            Click(g.Controls.OfType(Of PictureBox)().First(Function(c) c.Name.StartsWith("plantation_available_slot") And c.Visible))
+            Play.ClickOn(g.Controls.OfType(Of PictureBox)().First(Function(c) c.Name.StartsWith("plantation_available_slot") And c.Visible))
         ElseIf g.done_trading_button.Visible Then
             g.done_trading_button.PerformClick()
         ElseIf g.next_turn_button.Visible Then
@@ -82,14 +75,14 @@ Public Class JobTests1
                      g.bonus_roles_array(4) = 2
                      g.update_all_labels()
                      p.Answer("No")
-                     Click(g.role_trader_pic)
+                     Play.ClickOn(g.role_trader_pic)
                      Assert.True(g.p1_choosing_role)
                      Assert.True(g.role_trader_pic.Visible)
                      Assert.True(g.trader_bonus_label.Visible)
                      Assert.Equal(2, g.gold_p1)
 
                      p.Answer("Yes")
-                     Click(g.role_trader_pic)
+                     Play.ClickOn(g.role_trader_pic)
                      Assert.Equal(4, g.gold_p1)
                      Assert.Equal(0, g.bonus_roles_array(4))
                      Assert.True(g.trader_round)
@@ -97,7 +90,7 @@ Public Class JobTests1
                      Assert.True(g.done_trading_button.Visible)
 
                      ' A second card clicked once the role is chosen only shows what it does.
-                     Click(g.role_settler_pic)
+                     Play.ClickOn(g.role_settler_pic)
                      Assert.StartsWith("Inforole: The Settler", p.seen.Last())
                      Assert.False(g.settler_round)
                      Assert.True(g.trader_round)
@@ -117,8 +110,8 @@ Public Class JobTests1
                                                                     row_after_pick = g.plantation_available_array(0)
                                                                     Play.Click(f, "OK")
                                                                 End Sub))
-                     Click(g.role_settler_pic)
-                     Click(g.plantation_available_slot1)
+                     Play.ClickOn(g.role_settler_pic)
+                     Play.ClickOn(g.plantation_available_slot1)
                      Assert.Equal(0, row_after_pick)
                      Assert.Equal(tile, g.plantations_p1_array(1))
                      Assert.True(g.plant_p1_slot2.Visible)
@@ -138,8 +131,8 @@ Public Class JobTests1
                      Dim g As PuertoRico.Form1 = p.game
                      g.buildings_p1_array(0) = 231
                      p.Answer("Yes", "Yes")
-                     Click(g.role_settler_pic)
-                     Click(g.PictureBox1)
+                     Play.ClickOn(g.role_settler_pic)
+                     Play.ClickOn(g.PictureBox1)
                      Assert.Equal(61, g.plantations_p1_array(1))
                      Assert.Equal(7, g.goods_bank_array(5))
                      Assert.Equal(54, g.colonists_bank_num)
@@ -154,12 +147,12 @@ Public Class JobTests1
                      Dim g As PuertoRico.Form1 = p.game
                      g.buildings_p1_array(0) = 141
                      p.Answer("Yes", "Yes")
-                     Click(g.role_settler_pic)
+                     Play.ClickOn(g.role_settler_pic)
                      Assert.Equal(2, g.num_plantations_p1)
                      Assert.True(g.plant_p1_slot2.Visible)
                      Assert.True(g.settler_round)
                      p.Answer("Yes")
-                     Click(g.plantation_available_slot1)
+                     Play.ClickOn(g.plantation_available_slot1)
                      Assert.Equal(3, g.num_plantations_p1)
                  End Sub)
     End Sub
@@ -173,13 +166,13 @@ Public Class JobTests1
                      g.p1_choosing_role = False
                      g.settler_round = True
                      g.current_role_chooser = 3
-                     Click(g.PictureBox1)
+                     Play.ClickOn(g.PictureBox1)
                      Assert.Equal("Infoplant: You are not allowed to choose a quarry.", p.seen.Last())
                      Assert.Equal(0, g.plantations_p1_array(1))
 
                      g.buildings_p1_array(0) = 151
                      p.Answer("OK", "Yes")
-                     Click(g.PictureBox1)
+                     Play.ClickOn(g.PictureBox1)
                      Assert.Equal(60, g.plantations_p1_array(1))
                      Assert.Contains("Infobuilding1: Your manned Construction Hut allowed you to choose a quarry.", p.seen)
                  End Sub)
@@ -195,8 +188,8 @@ Public Class JobTests1
                      Next
                      g.update_all_labels()
                      p.Answer("Yes")
-                     Click(g.role_settler_pic)
-                     Click(g.PictureBox1)
+                     Play.ClickOn(g.role_settler_pic)
+                     Play.ClickOn(g.PictureBox1)
                      Assert.Contains("Infonopic: You already have 12 plantations. You cannot take another. Your turn is over.", p.seen)
                      Assert.False(g.settler_round)
                      Assert.Equal(2, g.num_plantations_p3)
@@ -215,21 +208,21 @@ Public Class JobTests1
                                                              total = CType(f, PuertoRico.Mayor1).p1_total_label.Text
                                                              Play.Click(f, "OK")
                                                          End Sub))
-                     Click(g.role_mayor_pic)
+                     Play.ClickOn(g.role_mayor_pic)
                      ' One colonist from the bank for the Mayor, one from the ship of three.
                      Assert.Equal("2", total)
                      Assert.Equal(2, g.idle_colonists_array(1))
                      Assert.False(g.next_turn_button.Visible)
 
-                     Click(g.build_p1_slot1)
+                     Play.ClickOn(g.build_p1_slot1)
                      Assert.Equal(111, g.buildings_p1_array(0))
                      Assert.True(g.next_turn_button.Visible)
-                     Click(g.build_p1_slot1)
+                     Play.ClickOn(g.build_p1_slot1)
                      Assert.Equal(110, g.buildings_p1_array(0))
                      Assert.Equal(2, g.idle_colonists_array(1))
                      Assert.False(g.next_turn_button.Visible)
-                     Click(g.build_p1_slot1)
-                     Click(g.plant_p1_slot1)
+                     Play.ClickOn(g.build_p1_slot1)
+                     Play.ClickOn(g.plant_p1_slot1)
                      Assert.Equal(11, g.plantations_p1_array(0))
                      Assert.Equal(0, g.idle_colonists_array(1))
                      Assert.Equal("Done Distributing", g.next_turn_button.Text)
@@ -249,7 +242,7 @@ Public Class JobTests1
                      Dim g As PuertoRico.Form1 = p.game
                      g.bonus_roles_array(6) = 1
                      p.Answer("Yes")
-                     Click(g.role_prospector1_pic)
+                     Play.ClickOn(g.role_prospector1_pic)
                      Assert.Equal(5, g.gold_p1)
                      Assert.Equal("5", g.gold_label.Text)
                      Assert.Equal("End Turn", g.next_turn_button.Text)
@@ -271,7 +264,7 @@ Public Class JobTests1
                      Dim boards As Func(Of String) = Function() String.Join(",", g.plantations_p2_array) & String.Join(",", g.plantations_p3_array) & String.Join(",", g.buildings_p2_array) & String.Join(",", g.buildings_p3_array) & g.gold_p2 & "," & g.gold_p3
                      Dim before As String = boards()
                      p.Answer("Yes")
-                     Click(g.role_trader_pic)
+                     Play.ClickOn(g.role_trader_pic)
                      g.done_trading_button.PerformClick()
                      For i As Integer = 1 To 100
                          If g.current_governor <> 1 Then Exit For
