@@ -276,6 +276,11 @@ Public Class JobTests1
                      Assert.NotEqual(before, boards())
                      Assert.Equal(CStr(g.gold_p2), g.player2_form.gold_label.Text)
                      Assert.Equal(g.num_plantations_p3, g.player3_form.Controls.OfType(Of PictureBox)().Count(Function(c) c.Name.StartsWith("plant_p3_slot") And c.Visible))
+                     ' View > Player 3 hides the board and shows it again.
+                     g.MenuItem5.PerformClick()
+                     Assert.False(g.player3_form.Visible)
+                     g.MenuItem5.PerformClick()
+                     Assert.True(g.player3_form.Visible)
                  End Sub)
     End Sub
 
