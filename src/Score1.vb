@@ -220,7 +220,7 @@ Public Class Score1
         Me.GroupBox2.Controls.Add(Me.p2_vp_buildings_label)
         Me.GroupBox2.Controls.Add(Me.Label8)
         Me.GroupBox2.Controls.Add(Me.p2_tie_breaker_label)
-        Me.GroupBox2.Location = New System.Drawing.Point(216, 8)
+        Me.GroupBox2.Location = New System.Drawing.Point(216, 104)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(140, 90)
         Me.GroupBox2.TabIndex = 10
@@ -309,7 +309,7 @@ Public Class Score1
         Me.GroupBox3.Controls.Add(Me.p3_vp_buildings_label)
         Me.GroupBox3.Controls.Add(Me.Label12)
         Me.GroupBox3.Controls.Add(Me.p3_tie_breaker_label)
-        Me.GroupBox3.Location = New System.Drawing.Point(360, 8)
+        Me.GroupBox3.Location = New System.Drawing.Point(360, 104)
         Me.GroupBox3.Name = "GroupBox3"
         Me.GroupBox3.Size = New System.Drawing.Size(140, 90)
         Me.GroupBox3.TabIndex = 20
@@ -398,7 +398,7 @@ Public Class Score1
         Me.groupbox4.Controls.Add(Me.p4_vp_buildings_label)
         Me.groupbox4.Controls.Add(Me.Label16)
         Me.groupbox4.Controls.Add(Me.p4_tie_breaker_label)
-        Me.groupbox4.Location = New System.Drawing.Point(504, 8)
+        Me.groupbox4.Location = New System.Drawing.Point(504, 104)
         Me.groupbox4.Name = "groupbox4"
         Me.groupbox4.Size = New System.Drawing.Size(140, 90)
         Me.groupbox4.TabIndex = 30
@@ -487,7 +487,7 @@ Public Class Score1
         Me.groupbox5.Controls.Add(Me.p5_vp_buildings_label)
         Me.groupbox5.Controls.Add(Me.Label20)
         Me.groupbox5.Controls.Add(Me.p5_tie_breaker_label)
-        Me.groupbox5.Location = New System.Drawing.Point(648, 8)
+        Me.groupbox5.Location = New System.Drawing.Point(648, 104)
         Me.groupbox5.Name = "groupbox5"
         Me.groupbox5.Size = New System.Drawing.Size(140, 90)
         Me.groupbox5.TabIndex = 40
@@ -592,8 +592,9 @@ Public Class Score1
 #End Region
 
     ' Form1 shows this window again through Visible, so closing it with the X only hides it.
+    ' Shown modal (score_summary) it closes as a dialog does, so the windows behind it wake up.
     Private Sub Score1_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing And Not Me.Modal Then
             e.Cancel = True
             Me.Hide()
         End If
