@@ -78,6 +78,9 @@ Public Class Play
                     Exit Sub
                 End If
                 last_box = box
+                ' Mono keeps a reused box's DialogResult when it is shown again, so forget it on close.
+                RemoveHandler box.FormClosed, AddressOf box_closed
+                AddHandler box.FormClosed, AddressOf box_closed
                 Dim text As Control() = box.Controls.Find("Label1", True)
                 seen.Add(box.GetType().Name & ": " & If(text.Length > 0, text(0).Text, ""))
                 Dim answer As Object = If(answers.Count > 0, answers.Dequeue(), "OK")
@@ -89,6 +92,10 @@ Public Class Play
                 Exit Sub
             End If
         Next
+    End Sub
+
+    Private Sub box_closed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        last_box = Nothing
     End Sub
 
     ' Clicks the button with this text on a box, or closes it and fails the test if it has none.
