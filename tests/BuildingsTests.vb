@@ -5,7 +5,7 @@ Public Class BuildingsTests
     <Fact>
     Public Sub Buying_a_small_building_takes_its_cost_fills_the_first_free_cell_and_ends_the_turn()
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.gold_p1 = 10
                      p.game.buildings_p1_array(0) = 111
                      Choose_builder(p, Slot(14))
@@ -42,7 +42,7 @@ Public Class BuildingsTests
     <Fact>
     Public Sub A_large_building_takes_two_free_cells_and_marks_the_column()
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.gold_p1 = 20
                      p.game.buildings_p1_array(0) = 110
                      Choose_builder(p, Slot(20))
@@ -58,7 +58,7 @@ Public Class BuildingsTests
     <Fact>
     Public Sub A_manned_University_gives_a_colonist_for_a_building_but_none_for_building_nothing()
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.gold_p1 = 10
                      p.game.buildings_p1_array(0) = 341
                      Dim bank As Integer = p.game.colonists_bank_num
@@ -68,7 +68,7 @@ Public Class BuildingsTests
                      Assert.Contains("Infobuilding1: Your manned University granted you a colonist for your building.", p.seen)
                  End Sub)
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.gold_p1 = 10
                      p.game.buildings_p1_array(0) = 341
                      Dim bank As Integer = p.game.colonists_bank_num
@@ -87,12 +87,12 @@ Public Class BuildingsTests
     Public Sub Outside_the_players_own_builder_turn_nothing_can_be_bought()
         ' View > Buildings while player 1 chooses a role.
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      Browse(p)
                  End Sub)
         ' View > Buildings in the Builder phase on player 2's turn.
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.p1_choosing_role = False
                      p.game.builder_round = True
                      p.game.current_role_chooser = 2
@@ -119,7 +119,7 @@ Public Class BuildingsTests
     ' Factory, takes the refusal with OK and closes the dialog.
     Private Shared Sub Refused(ByVal gold As Integer, ByVal owned As Integer)
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.gold_p1 = gold
                      p.game.buildings_p1_array(0) = owned
                      Choose_builder(p, Slot(14), "OK", Close_box)
@@ -137,7 +137,7 @@ Public Class BuildingsTests
     Private Shared Function Spent(ByVal chooser As Integer, ByVal quarries As Integer, ByVal n As Integer) As Integer
         Dim gold_left As Integer
         Play.Run(Sub(p)
-                     New_game(p)
+                     p.NewGame()
                      p.game.gold_p1 = 20
                      For i As Integer = 1 To quarries
                          p.game.plantations_p1_array(i) = 61
@@ -152,13 +152,6 @@ Public Class BuildingsTests
                  End Sub)
         Return 20 - gold_left
     End Function
-
-    ' Game > New and Start Game with the defaults: seat 1 is the governor and chooses first.
-    Private Shared Sub New_game(ByVal p As Play)
-        p.Start()
-        p.game.menu_game_new.PerformClick()
-        p.game.start_game_button.PerformClick()
-    End Sub
 
     ' Player 1 takes the Builder role (Yes, then OK to "Please choose a building") and works
     ' the Buildings dialog with the answers given; every box after them gets OK.

@@ -5,9 +5,7 @@ Public Class DialogTests
     <Fact>
     Public Sub Choosing_a_role_asks_Yes_or_No_first()
         Play.Run(Sub(p)
-                     p.Start()
-                     p.game.menu_game_new.PerformClick()
-                     p.game.start_game_button.PerformClick()
+                     p.NewGame()
                      Assert.True(p.game.p1_choosing_role)
                      p.game.bonus_roles_array(0) = 2
                      Dim gold As Integer = p.game.gold_p1

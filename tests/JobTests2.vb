@@ -1,18 +1,10 @@
 ' Jobs 8 to 10 of JOBS.md: the craftsman, the trader and the captain, played by player 1.
 Public Class JobTests2
 
-    ' Clicks a control as the player does (labels and pictures have no PerformClick).
-    Private Shared Sub Click(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     ' Game > New and Start Game with this many players; in seat 1 player 1 is the governor and
     ' chooses the first role.
     Private Shared Sub NewGame(ByVal p As Play, ByVal players As Integer)
-        p.Start()
-        p.game.setup_form.num_players_updown.Value = players
-        p.game.menu_game_new.PerformClick()
-        p.game.start_game_button.PerformClick()
+        p.NewGame(players)
         Assert.True(p.game.p1_choosing_role)
     End Sub
 
@@ -32,14 +24,14 @@ Public Class JobTests2
                      g.plantations_p1_array(1) = 51
                      g.buildings_p1_array(0) = 321
                      p.Answer("Yes")
-                     Click(g.role_craftsman_pic)
+                     Play.ClickOn(g.role_craftsman_pic)
                      Assert.Equal("1", g.craftsman1_form.p1_corn_label.Text)
                      Assert.Equal("1", g.craftsman1_form.p1_coffee_label.Text)
                      Assert.False(g.craftsman1_form.PictureBox2.Visible)
                      Assert.Equal({0, 0, 1, 0, 1}, g.goods_p1_array)
                      Assert.Equal(8, g.goods_bank_array(4))
                      p.Answer("Yes")
-                     Click(g.num_coffee_bank_label)
+                     Play.ClickOn(g.num_coffee_bank_label)
                      Assert.Equal(2, g.goods_p1_array(4))
                      Assert.Equal(7, g.goods_bank_array(4))
                      Assert.True(g.next_turn_button.Visible)
@@ -54,12 +46,12 @@ Public Class JobTests2
                      Dim g = p.game
                      g.plantations_p1_array(0) = 31
                      p.Answer("Yes")
-                     Click(g.role_craftsman_pic)
-                     Click(g.num_sugar_bank_label)
+                     Play.ClickOn(g.role_craftsman_pic)
+                     Play.ClickOn(g.num_sugar_bank_label)
                      Assert.Equal(0, g.goods_p1_array(1))
                      p.Answer("Yes")
-                     Click(g.num_corn_bank_label)
-                     Click(g.num_corn_bank_label)
+                     Play.ClickOn(g.num_corn_bank_label)
+                     Play.ClickOn(g.num_corn_bank_label)
                      Assert.Equal(2, g.goods_p1_array(2))
                      Assert.Equal(2, p.seen.FindAll(Function(s) s.StartsWith("MessageBoxForm")).Count)
                      Assert.DoesNotContain(p.seen, Function(b) b.Contains("ALERT"))
@@ -80,7 +72,7 @@ Public Class JobTests2
                      g.buildings_p1_array(2) = 331
                      Dim gold As Integer = g.gold_p1
                      p.Answer("Yes")
-                     Click(g.role_craftsman_pic)
+                     Play.ClickOn(g.role_craftsman_pic)
                      Assert.Equal({2, 0, 1, 0, 1}, g.goods_p1_array)
                      Assert.Equal(gold + 2, g.gold_p1)
                      Assert.DoesNotContain(p.seen, Function(b) b.Contains("ALERT"))
@@ -95,9 +87,9 @@ Public Class JobTests2
                      Give(g, 4, 2)
                      Dim gold As Integer = g.gold_p1
                      p.Answer("Yes")
-                     Click(g.role_trader_pic)
+                     Play.ClickOn(g.role_trader_pic)
                      p.Answer("Yes")
-                     Click(g.num_coffee_label)
+                     Play.ClickOn(g.num_coffee_label)
                      Assert.Equal(gold + 5, g.gold_p1)
                      Assert.Equal({5, 0, 0, 0}, g.trading_house_array)
                      Assert.Equal(1, g.goods_p1_array(4))
@@ -122,12 +114,12 @@ Public Class JobTests2
                      g.buildings_p1_array(1) = 251
                      Dim gold As Integer = g.gold_p1
                      p.Answer("Yes")
-                     Click(g.role_trader_pic)
-                     Click(g.num_indigo_label)
+                     Play.ClickOn(g.role_trader_pic)
+                     Play.ClickOn(g.num_indigo_label)
                      Assert.Equal(1, g.goods_p1_array(0))
                      g.buildings_p1_array(2) = 241
                      p.Answer("Yes")
-                     Click(g.num_indigo_label)
+                     Play.ClickOn(g.num_indigo_label)
                      Assert.Equal(gold + 5, g.gold_p1)
                      Assert.Equal({1, 1, 0, 0}, g.trading_house_array)
                      g.p1_traded = False
@@ -136,7 +128,7 @@ Public Class JobTests2
                      g.goods_bank_array(1) -= 1
                      g.goods_bank_array(2) -= 1
                      p.Answer("Yes")
-                     Click(g.num_coffee_label)
+                     Play.ClickOn(g.num_coffee_label)
                      Assert.Equal(gold + 5, g.gold_p1)
                      Assert.Equal(1, g.goods_p1_array(4))
                      Assert.DoesNotContain(p.seen, Function(b) b.Contains("ALERT"))
@@ -151,11 +143,11 @@ Public Class JobTests2
                      Give(g, 2, 3)
                      Dim bank As Integer = g.vp_bank_num
                      p.Answer("Yes")
-                     Click(g.role_captain_pic)
+                     Play.ClickOn(g.role_captain_pic)
                      p.Answer("Yes")
-                     Click(g.num_corn_label)
+                     Play.ClickOn(g.num_corn_label)
                      p.Answer("Yes")
-                     Click(g.shipb_pic)
+                     Play.ClickOn(g.shipb_pic)
                      Assert.Equal({5, 3, 3}, g.shipb_array.Take(3).ToArray())
                      Assert.Equal(0, g.goods_p1_array(2))
                      Assert.Equal(4, g.vpchips_p1)
@@ -182,16 +174,16 @@ Public Class JobTests2
                      g.goods_bank_array(0) -= 5
                      g.buildings_p1_array(0) = 351
                      p.Answer("Yes")
-                     Click(g.role_captain_pic)
+                     Play.ClickOn(g.role_captain_pic)
                      p.Answer("Yes")
-                     Click(g.num_indigo_label)
+                     Play.ClickOn(g.num_indigo_label)
                      Assert.Equal(2, g.goods_p1_array(0))
                      p.Answer("Yes")
-                     Click(g.num_sugar_label)
-                     Click(g.shipa_pic)
+                     Play.ClickOn(g.num_sugar_label)
+                     Play.ClickOn(g.shipa_pic)
                      Assert.Equal({4, 1, 3}, g.shipa_array.Take(3).ToArray())
                      p.Answer("Yes")
-                     Click(g.shipc_pic)
+                     Play.ClickOn(g.shipc_pic)
                      Assert.Equal({6, 2, 2}, g.shipc_array.Take(3).ToArray())
                      Assert.Equal(0, g.goods_p1_array(1))
                      Assert.Equal(4, g.vpchips_p1)
@@ -206,7 +198,7 @@ Public Class JobTests2
                      Dim g = p.game
                      Give(g, 2, 2)
                      g.ready_to_ship_corn = True
-                     Click(g.shipa_pic)
+                     Play.ClickOn(g.shipa_pic)
                      Assert.Equal(0, g.shipa_array(1))
                      Assert.Equal(2, g.goods_p1_array(2))
                      Assert.Contains("MessageBoxForm: ", p.seen)

@@ -1,10 +1,5 @@
 Public Class JobTests3
 
-    ' Raises a control's Click as the player's mouse does (labels and pictures have no PerformClick).
-    Private Shared Sub ClickOn(ByVal c As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
     Private Shared Sub NewGame(ByVal p As Play, ByVal players As Integer)
         p.Start()
         p.game.setup_form.num_players_updown.Value = players
@@ -82,11 +77,11 @@ Public Class JobTests3
         Play.Run(Sub(p)
                      NewGame(p, 3)
                      p.seen.Clear()
-                     ClickOn(p.game.colonist_ship_pic)
-                     ClickOn(p.game.num_colonist_bank_label)
-                     ClickOn(p.game.vpremain_label)
-                     ClickOn(p.game.governor_pic)
-                     ClickOn(p.game.settler_bonus_label)
+                     Play.ClickOn(p.game.colonist_ship_pic)
+                     Play.ClickOn(p.game.num_colonist_bank_label)
+                     Play.ClickOn(p.game.vpremain_label)
+                     Play.ClickOn(p.game.governor_pic)
+                     Play.ClickOn(p.game.settler_bonus_label)
                      Assert.Equal(5, p.seen.Count)
                      Assert.StartsWith("Inforole: This is the number of colonsits currently on the ship.", p.seen(0))
                      Assert.StartsWith("Inforole: This is the number of colonists remaining in the game.", p.seen(1))

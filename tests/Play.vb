@@ -64,6 +64,14 @@ Public Class Play
         game.nondis_button.PerformClick()
     End Sub
 
+    ' Cover OK, Game > New with this many players, as Game > Setup sets them, and Start Game.
+    Public Sub NewGame(Optional ByVal players As Integer = 3)
+        Start()
+        game.setup_form.num_players_updown.Value = players
+        game.menu_game_new.PerformClick()
+        game.start_game_button.PerformClick()
+    End Sub
+
     ' Queues answers: the text of a button to click, or an Action(Of Form) that works the box.
     Public Sub Answer(ByVal ParamArray what() As Object)
         For Each a As Object In what

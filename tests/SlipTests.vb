@@ -1,16 +1,9 @@
 Public Class SlipTests
 
-    Private Shared Sub NewGame(ByVal p As Play, ByVal players As Integer)
-        p.Start()
-        p.game.setup_form.num_players_updown.Value = players
-        p.game.menu_game_new.PerformClick()
-        p.game.start_game_button.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub Large_building_in_slot_16_to_19_scores_its_bonus()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      ' Guild Hall in slot 16 and a small indigo plant: 4 + 1 base, +1 bonus.
                      p.game.buildings_p1_array = New Integer(19) {}
                      p.game.buildings_p1_array(0) = 110
@@ -28,7 +21,7 @@ Public Class SlipTests
     <Fact>
     Public Sub Colonist_placed_on_a_Fortress_still_counts()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      p.game.mayor_round = True
                      p.game.current_player = 1
                      p.game.buildings_p1_array(12) = 430
@@ -44,7 +37,7 @@ Public Class SlipTests
     <Fact>
     Public Sub Fortress_of_player_3_scores_with_player_1_holding_no_colonists()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      p.game.buildings_p3_array = New Integer(19) {}
                      p.game.buildings_p3_array(12) = 431
                      p.game.colonists_array(1) = 0
@@ -57,7 +50,7 @@ Public Class SlipTests
     <Fact>
     Public Sub Players_3_and_4_ship_to_an_empty_ship_when_ship_A_is_full()
         Play.Run(Sub(p)
-                     NewGame(p, 4)
+                     p.NewGame(4)
                      For player As Integer = 3 To 4
                          ' Ship A full of corn, ships B and C empty; the player holds 2 indigo.
                          p.game.shipa_array = New Integer() {4, 4, 3, 0}
@@ -84,7 +77,7 @@ Public Class SlipTests
     <Fact>
     Public Sub Computer_builds_a_production_building_for_its_manned_plantation()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      ' Only the Small Indigo Plant is for sale; player 2 has one manned indigo.
                      For i As Integer = 0 To p.game.buildings_available_array.Length - 1
                          p.game.buildings_available_array(i) = 0
@@ -107,7 +100,7 @@ Public Class SlipTests
     <Fact>
     Public Sub Computer_owning_an_unmanned_Wharf_does_not_build_another()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      ' Only the Wharf is for sale. Building it is a 50% roll, so try often.
                      For i As Integer = 0 To p.game.buildings_available_array.Length - 1
                          p.game.buildings_available_array(i) = 0

@@ -2,9 +2,7 @@ Public Class StorageTests
 
     ' A started game at the end of its Captain phase, with no goods or buildings on any board.
     Private Shared Sub Captain_phase_end(ByVal p As Play, ByVal chooser As Integer)
-        p.Start()
-        p.game.menu_game_new.PerformClick()
-        p.game.start_game_button.PerformClick()
+        p.NewGame()
         p.game.captain_round = True
         p.game.current_role_chooser = chooser
         p.game.current_player = chooser
