@@ -3,14 +3,6 @@
 ' first governor.
 Public Class JobTests1
 
-    ' Game > Setup's player count, Game > New, Start Game.
-    Private Shared Sub NewGame(ByVal p As Play, ByVal players As Integer)
-        p.Start()
-        p.game.setup_form.num_players_updown.Value = players
-        p.game.menu_game_new.PerformClick()
-        p.game.start_game_button.PerformClick()
-    End Sub
-
     ' Answers every box as a player who always agrees and builds nothing.
     Private Shared Sub Agree(ByVal p As Play)
         p.answers.Clear()
@@ -47,7 +39,7 @@ Public Class JobTests1
     <InlineData(5, 4, 95, 122, " 6")>
     Public Sub New_game_and_Start_deal_the_endowments_and_the_governor_chooses(ByVal players As Integer, ByVal gold As Integer, ByVal bank As Integer, ByVal vp As Integer, ByVal smallest_ship As String)
         Play.Run(Sub(p)
-                     NewGame(p, players)
+                     p.NewGame(players)
                      Dim g As PuertoRico.Form1 = p.game
                      Assert.Equal(New Integer() {gold, gold, gold, If(players > 3, gold, 0), If(players > 4, gold, 0)}, New Integer() {g.gold_p1, g.gold_p2, g.gold_p3, g.gold_p4, g.gold_p5})
                      Assert.Equal(bank, g.colonists_bank_num)
@@ -70,7 +62,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Choosing_a_role_asks_first_pays_its_doubloons_and_other_cards_only_explain_themselves()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      g.bonus_roles_array(4) = 2
                      g.update_all_labels()
@@ -101,7 +93,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Settler_plantation_lands_on_the_board_and_leaves_the_face_up_row()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      Dim tile As Integer = g.plantation_available_array(0)
                      Dim row_after_pick As Integer = -1
@@ -127,7 +119,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Settler_quarry_with_a_manned_Hospice_comes_with_a_colonist()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      g.buildings_p1_array(0) = 231
                      p.Answer("Yes", "Yes")
@@ -143,7 +135,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Settler_Hacienda_draws_an_extra_plantation_before_the_pick()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      g.buildings_p1_array(0) = 141
                      p.Answer("Yes", "Yes")
@@ -160,7 +152,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Settler_quarry_needs_the_role_or_a_Construction_Hut()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      ' Player 3 chose the Settler; player 1 settles after it.
                      g.p1_choosing_role = False
@@ -181,7 +173,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Settler_with_twelve_plantations_ends_the_turn_from_the_quarry_too()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      For i As Integer = 1 To 11
                          g.plantations_p1_array(i) = 20
@@ -199,7 +191,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Mayor_hands_out_colonists_that_move_on_and_off_by_clicking()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      g.buildings_p1_array(0) = 110
                      g.update_all_labels()
@@ -238,7 +230,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Prospector_takes_one_doubloon_besides_the_card_bonus()
         Play.Run(Sub(p)
-                     NewGame(p, 4)
+                     p.NewGame(4)
                      Dim g As PuertoRico.Form1 = p.game
                      g.bonus_roles_array(6) = 1
                      p.Answer("Yes")
@@ -259,7 +251,7 @@ Public Class JobTests1
     <InlineData(5)>
     Public Sub Computer_players_take_their_roles_and_the_governor_passes(ByVal players As Integer)
         Play.Run(Sub(p)
-                     NewGame(p, players)
+                     p.NewGame(players)
                      Dim g As PuertoRico.Form1 = p.game
                      Dim boards As Func(Of String) = Function() String.Join(",", g.plantations_p2_array) & String.Join(",", g.plantations_p3_array) & String.Join(",", g.buildings_p2_array) & String.Join(",", g.buildings_p3_array) & g.gold_p2 & "," & g.gold_p3
                      Dim before As String = boards()
@@ -282,7 +274,7 @@ Public Class JobTests1
     <Fact>
     Public Sub Computer_builder_counts_its_manned_quarry_and_takes_the_building_from_its_own_supply()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      ' Player 1 chose the Builder; player 2 has no doubloons but a manned quarry,
                      ' so only a Small Market (cost 1) is free for it.
@@ -309,7 +301,7 @@ Public Class JobTests1
     <Fact>
     Public Sub End_of_round_pays_the_unchosen_roles_and_passes_the_governor()
         Play.Run(Sub(p)
-                     NewGame(p, 3)
+                     p.NewGame(3)
                      Dim g As PuertoRico.Form1 = p.game
                      ' Settler, builder and trader were taken this round.
                      g.p1_choosing_role = False
