@@ -8,13 +8,6 @@ Public Class JobTests2
         Assert.True(p.game.p1_choosing_role)
     End Sub
 
-    ' Moves n of a good (0 indigo .. 4 coffee) from the bank to player 1, as production would, so
-    ' the program's count of every good still adds up.
-    Private Shared Sub Give(ByVal g As PuertoRico.Form1, ByVal good As Integer, ByVal n As Integer)
-        g.goods_bank_array(good) -= n
-        g.goods_p1_array(good) += n
-    End Sub
-
     <Fact>
     Public Sub Craftsman_produces_shows_the_yields_and_gives_the_chosen_extra_good()
         Play.Run(Sub(p)
@@ -84,7 +77,7 @@ Public Class JobTests2
         Play.Run(Sub(p)
                      NewGame(p, 4)
                      Dim g = p.game
-                     Give(g, 4, 2)
+                     p.Give(g.goods_p1_array, 4, 2)
                      Dim gold As Integer = g.gold_p1
                      p.Answer("Yes")
                      Play.ClickOn(g.role_trader_pic)
@@ -106,8 +99,8 @@ Public Class JobTests2
         Play.Run(Sub(p)
                      NewGame(p, 3)
                      Dim g = p.game
-                     Give(g, 0, 1)
-                     Give(g, 4, 1)
+                     p.Give(g.goods_p1_array, 0, 1)
+                     p.Give(g.goods_p1_array, 4, 1)
                      g.trading_house_array(0) = 1
                      g.goods_bank_array(0) -= 1
                      g.buildings_p1_array(0) = 131
@@ -140,7 +133,7 @@ Public Class JobTests2
         Play.Run(Sub(p)
                      NewGame(p, 3)
                      Dim g = p.game
-                     Give(g, 2, 3)
+                     p.Give(g.goods_p1_array, 2, 3)
                      Dim bank As Integer = g.vp_bank_num
                      p.Answer("Yes")
                      Play.ClickOn(g.role_captain_pic)
@@ -164,8 +157,8 @@ Public Class JobTests2
         Play.Run(Sub(p)
                      NewGame(p, 3)
                      Dim g = p.game
-                     Give(g, 0, 2)
-                     Give(g, 1, 2)
+                     p.Give(g.goods_p1_array, 0, 2)
+                     p.Give(g.goods_p1_array, 1, 2)
                      g.shipa_array(1) = 1
                      g.shipa_array(2) = 3
                      g.goods_bank_array(2) -= 1
@@ -196,7 +189,7 @@ Public Class JobTests2
         Play.Run(Sub(p)
                      NewGame(p, 3)
                      Dim g = p.game
-                     Give(g, 2, 2)
+                     p.Give(g.goods_p1_array, 2, 2)
                      g.ready_to_ship_corn = True
                      Play.ClickOn(g.shipa_pic)
                      Assert.Equal(0, g.shipa_array(1))

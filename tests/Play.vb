@@ -72,6 +72,13 @@ Public Class Play
         game.start_game_button.PerformClick()
     End Sub
 
+    ' Moves n barrels of a good (0 indigo .. 4 coffee) from the bank to a player's goods, as
+    ' production would, so the program's count of every good still adds up.
+    Public Sub Give(ByVal goods() As Integer, ByVal good As Integer, ByVal n As Integer)
+        goods(good) = goods(good) + n
+        game.goods_bank_array(good) = game.goods_bank_array(good) - n
+    End Sub
+
     ' Queues answers: the text of a button to click, or an Action(Of Form) that works the box.
     Public Sub Answer(ByVal ParamArray what() As Object)
         For Each a As Object In what

@@ -8,12 +8,6 @@ Public Class StorageTests
         p.game.current_player = chooser
     End Sub
 
-    ' Moves n barrels of a good from the bank to a player, as production would.
-    Private Shared Sub Give(ByVal p As Play, ByVal goods() As Integer, ByVal good As Integer, ByVal n As Integer)
-        goods(good) = goods(good) + n
-        p.game.goods_bank_array(good) = p.game.goods_bank_array(good) - n
-    End Sub
-
     ' Ticks the named options of the storage dialog, then its close button.
     Private Shared Function Tick(ByVal ParamArray names() As String) As Action(Of Form)
         Return Sub(f)
@@ -29,8 +23,8 @@ Public Class StorageTests
         Play.Run(Sub(p)
                      Captain_phase_end(p, 1)
                      p.game.buildings_p1_array(0) = 161
-                     Give(p, p.game.goods_p1_array, 0, 2)
-                     Give(p, p.game.goods_p1_array, 2, 3)
+                     p.Give(p.game.goods_p1_array, 0, 2)
+                     p.Give(p.game.goods_p1_array, 2, 3)
                      p.Answer(Tick("indigo2", "corn1"))
                      p.game.end_captain_phase()
                      Assert.Equal(New Integer() {2, 0, 1, 0, 0}, p.game.goods_p1_array)
@@ -42,8 +36,8 @@ Public Class StorageTests
     Public Sub Without_a_warehouse_only_one_barrel_of_one_good_is_kept()
         Play.Run(Sub(p)
                      Captain_phase_end(p, 1)
-                     Give(p, p.game.goods_p1_array, 0, 2)
-                     Give(p, p.game.goods_p1_array, 2, 3)
+                     p.Give(p.game.goods_p1_array, 0, 2)
+                     p.Give(p.game.goods_p1_array, 2, 3)
                      p.Answer(Tick("corn1", "indigo1"))
                      p.game.end_captain_phase()
                      Assert.False(p.game.storage_form.GroupBox2.Visible)
@@ -58,7 +52,7 @@ Public Class StorageTests
         Play.Run(Sub(p)
                      Dim shown As New List(Of Boolean)
                      Captain_phase_end(p, 1)
-                     Give(p, p.game.goods_p1_array, 2, 3)
+                     p.Give(p.game.goods_p1_array, 2, 3)
                      p.Answer(New Action(Of Form)(Sub(f)
                                                       Dim box As PuertoRico.Storage1 = CType(f, PuertoRico.Storage1)
                                                       box.storage_close_button.PerformClick()
@@ -81,8 +75,8 @@ Public Class StorageTests
                      Captain_phase_end(p, 2)
                      p.game.buildings_p2_array(0) = 161
                      p.game.buildings_p3_array(0) = 161
-                     Give(p, p.game.goods_p3_array, 3, 4)
-                     Give(p, p.game.goods_p1_array, 2, 3)
+                     p.Give(p.game.goods_p3_array, 3, 4)
+                     p.Give(p.game.goods_p1_array, 2, 3)
                      p.Answer("OK", Tick("corn1"))
                      p.game.end_captain_phase()
                      Assert.Equal(New Integer() {0, 0, 0, 4, 0}, p.game.goods_p3_array)
