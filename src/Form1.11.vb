@@ -70,9 +70,9 @@ Partial Public Class Form1
         'make sure the starting slide shows properly
         score_form.GroupBox1.Location = New Point(72, 8)
         ' Layout rule: boxes at y=8 form the top row for the current leaders, and y=104 pushes a
-        ' box down. A strictly higher total drops every earlier box and puts this player alone on
-        ' top.
-        If p2_total_score > current_best_score Then
+        ' box down. A strictly higher total, or an equal total with a higher tie-breaker, drops
+        ' every earlier box and puts this player alone on top.
+        If p2_total_score > current_best_score Or (p2_total_score = current_best_score And p2_tiebreaker > current_best_tiebreaker) Then
             current_best_score = p2_total_score
             current_best_tiebreaker = p2_tiebreaker
             current_winner = "p2"
@@ -80,12 +80,12 @@ Partial Public Class Form1
             score_form.GroupBox2.Location = New Point(216, 8)
         End If
         ' This check also fires right after the block above has just set this player as leader,
-        ' which only re-places the same box. On an equal total the box joins the top row, and
-        ' current_winner stays with the earlier player.
-        If p2_total_score = current_best_score Then
+        ' which only re-places the same box. On an equal total and equal tie-breaker the box joins
+        ' the top row, and current_winner stays with the earlier player.
+        If p2_total_score = current_best_score And p2_tiebreaker = current_best_tiebreaker Then
             score_form.GroupBox2.Location = New Point(216, 8)
         End If
-        If p3_total_score > current_best_score Then
+        If p3_total_score > current_best_score Or (p3_total_score = current_best_score And p3_tiebreaker > current_best_tiebreaker) Then
             current_best_score = p3_total_score
             current_best_tiebreaker = p3_tiebreaker
             current_winner = "p3"
@@ -93,12 +93,12 @@ Partial Public Class Form1
             score_form.GroupBox2.Location = New Point(216, 104)
             score_form.GroupBox3.Location = New Point(360, 8)
         End If
-        ' Example: totals 30, 35, 35. p2 beats 30, so box 1 drops and box 2 rises. p3 equals 35
-        ' and joins box 2 on top, while current_winner stays "p2".
-        If p3_total_score = current_best_score Then
+        ' Example: totals 30, 35, 35 with equal tie-breakers. p2 beats 30, so box 1 drops and box 2
+        ' rises. p3 equals 35 and joins box 2 on top, while current_winner stays "p2".
+        If p3_total_score = current_best_score And p3_tiebreaker = current_best_tiebreaker Then
             score_form.GroupBox3.Location = New Point(360, 8)
         End If
-        If p4_total_score > current_best_score Then
+        If p4_total_score > current_best_score Or (p4_total_score = current_best_score And p4_tiebreaker > current_best_tiebreaker) Then
             current_best_score = p4_total_score
             current_best_tiebreaker = p4_tiebreaker
             current_winner = "p4"
@@ -107,10 +107,10 @@ Partial Public Class Form1
             score_form.GroupBox3.Location = New Point(360, 104)
             score_form.groupbox4.Location = New Point(504, 8)
         End If
-        If p4_total_score = current_best_score Then
+        If p4_total_score = current_best_score And p4_tiebreaker = current_best_tiebreaker Then
             score_form.groupbox4.Location = New Point(504, 8)
         End If
-        If p5_total_score > current_best_score Then
+        If p5_total_score > current_best_score Or (p5_total_score = current_best_score And p5_tiebreaker > current_best_tiebreaker) Then
             current_best_score = p5_total_score
             current_best_tiebreaker = p5_tiebreaker
             current_winner = "p5"
@@ -120,7 +120,7 @@ Partial Public Class Form1
             score_form.groupbox4.Location = New Point(504, 104)
             score_form.groupbox5.Location = New Point(648, 8)
         End If
-        If p5_total_score = current_best_score Then
+        If p5_total_score = current_best_score And p5_tiebreaker = current_best_tiebreaker Then
             score_form.groupbox5.Location = New Point(648, 8)
         End If
 
@@ -580,7 +580,7 @@ Partial Public Class Form1
         Loop
     End Sub
     '**************************************************************
-    '          CHANCE OF ROLL OF DIE BEING LESS THAN AND ENQUAL NUM
+    '          CHANCE OF ROLL OF DIE BEING LESS THAN NUM
     '
     Public Sub chance_of_action(ByVal percent_chance)
 
@@ -589,7 +589,7 @@ Partial Public Class Form1
         ' Draws a whole number from 0 to 99.
         random1 = Int(100 * Rnd() + 0)
         'chance of being less than
-        If random1 <= percent_chance Then
+        If random1 < percent_chance Then
             chance = True
         Else
             chance = False
