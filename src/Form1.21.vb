@@ -45,6 +45,8 @@ Partial Public Class Form1
             shipc_slot8.Visible = True
         End If
 
+        release_ship_slot_images()
+
         ' Str puts a leading space before a non-negative number, so Chars(1) is its first digit.
         ' For example, Str(3) is " 3", which gives "pic\b3.bmp". Only that one digit reaches the
         ' file name, so index 2 must hold a code from 0 to 9 for its own picture to load.
@@ -231,6 +233,16 @@ Partial Public Class Form1
         Label8.Text = Str(shipb_array(3))
         Label9.Text = Str(shipc_array(3))
 
+    End Sub
+
+    Private Sub release_ship_slot_images()
+        For Each slot As PictureBox In New PictureBox() {shipa_slot1, shipa_slot2, shipa_slot3, shipa_slot4, shipa_slot5, shipa_slot6, _
+                shipb_slot1, shipb_slot2, shipb_slot3, shipb_slot4, shipb_slot5, shipb_slot6, shipb_slot7, _
+                shipc_slot1, shipc_slot2, shipc_slot3, shipc_slot4, shipc_slot5, shipc_slot6, shipc_slot7, shipc_slot8}
+            Dim old_image As Image = slot.Image
+            slot.Image = Nothing
+            If old_image IsNot Nothing Then old_image.Dispose()
+        Next slot
     End Sub
 
     ''' <summary>
