@@ -81,6 +81,9 @@ Partial Public Class Form1
         End If
 
         If current_player = 3 Then
+            check_for_building(241) 'office
+            If found_building = True Then p3_manned_office = True
+
             counter2 = 0
             Do
                 If goods_p3_array(counter2) > 0 Then
@@ -92,6 +95,9 @@ Partial Public Class Form1
         End If
 
         If current_player = 4 Then
+            check_for_building(241) 'office
+            If found_building = True Then p4_manned_office = True
+
             counter2 = 0
             Do
                 If goods_p4_array(counter2) > 0 Then
@@ -103,6 +109,9 @@ Partial Public Class Form1
         End If
 
         If current_player = 5 Then
+            check_for_building(241) 'office
+            If found_building = True Then p5_manned_office = True
+
             counter2 = 0
             Do
                 If goods_p5_array(counter2) > 0 Then
