@@ -405,8 +405,8 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Same check again, with the quarry discount equal to the number of manned quarries for counts
-    ''' 0 to 4.
+    ''' Same check again, with the quarry discount equal to the number of manned quarries, at most
+    ''' 4.
     ''' </summary>
     Public Sub determine_if_buyable4(ByVal avail_index, ByVal buildingnumber, ByVal buildbasecost)
 
@@ -432,7 +432,7 @@ Partial Public Class Form1
                     discount1 = 0
                 End If
 
-                If num_manned_quarries_p2 = 4 Then
+                If num_manned_quarries_p2 >= 4 Then
                     discount2 = 4
                 End If
                 If num_manned_quarries_p2 = 3 Then
@@ -482,7 +482,7 @@ Partial Public Class Form1
                     discount1 = 0
                 End If
 
-                If num_manned_quarries_p3 = 4 Then
+                If num_manned_quarries_p3 >= 4 Then
                     discount2 = 4
                 End If
                 If num_manned_quarries_p3 = 3 Then
@@ -532,7 +532,7 @@ Partial Public Class Form1
                     discount1 = 0
                 End If
 
-                If num_manned_quarries_p4 = 4 Then
+                If num_manned_quarries_p4 >= 4 Then
                     discount2 = 4
                 End If
                 If num_manned_quarries_p4 = 3 Then
@@ -582,7 +582,7 @@ Partial Public Class Form1
                     discount1 = 0
                 End If
 
-                If num_manned_quarries_p5 = 4 Then
+                If num_manned_quarries_p5 >= 4 Then
                     discount2 = 4
                 End If
                 If num_manned_quarries_p5 = 3 Then
