@@ -245,17 +245,17 @@ Partial Public Class Form1
                 indigo_points_shipc = shipc_array(3)
             End If
         End If
-        ' For the biggest empty ship the points are the whole of index 3, not limited by goods
-        ' held: 5 with 2 indigo gives 5. These tests run after the shipnum tests, so for the same
+        ' For the biggest empty ship the points are likewise the smaller of index 3 and goods
+        ' held: 5 with 2 indigo gives 2. These tests run after the shipnum tests, so for the same
         ' ship they replace that value.
         If indigo_ship_full = False And biggest_empty_ship = "shipa" Then
-            indigo_points_shipa = shipa_array(3)
+            indigo_points_shipa = If(shipa_array(3) >= goods_p5_array(0), goods_p5_array(0), shipa_array(3))
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipb" Then
-            indigo_points_shipb = shipb_array(3)
+            indigo_points_shipb = If(shipb_array(3) >= goods_p5_array(0), goods_p5_array(0), shipb_array(3))
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipc" Then
-            indigo_points_shipc = shipc_array(3)
+            indigo_points_shipc = If(shipc_array(3) >= goods_p5_array(0), goods_p5_array(0), shipc_array(3))
         End If
         'sugar
         If sugar_shipnum = 1 And sugar_ship_available = True Then
