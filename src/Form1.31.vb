@@ -557,7 +557,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub p2_process_building(ByVal buildnum)
         check_for_building(341)
-        If found_building = True Then
+        If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
             If colonists_bank_num > 0 Then
                 colonists_bank_num = colonists_bank_num - 1
                 infobox_building1(p2_name & "'s manned University granted a " & "colonist for their building.", 341)
@@ -602,7 +602,7 @@ Partial Public Class Form1
         ' University colonist is taken, and p2_ai_done stays unset.
         If large_build_spot <> 99 Then
             check_for_building(341)
-            If found_building = True Then
+            If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
                 If colonists_bank_num > 0 Then
                     colonists_bank_num = colonists_bank_num - 1
                     infobox_building1(p2_name & "'s manned University granted a " & "colonist for their building.", 341)
@@ -738,7 +738,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub p3_process_building(ByVal buildnum)
         check_for_building(341)
-        If found_building = True Then
+        If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
             If colonists_bank_num > 0 Then
                 colonists_bank_num = colonists_bank_num - 1
                 infobox_building1(p3_name & "'s manned University granted a " & "colonist for their building.", 341)
