@@ -384,16 +384,17 @@ Partial Public Class Form1
     ''' <summary>
     ''' Picks the good with the most barrels for current_player 2 to 5, leaving its index in
     ''' best_storage_type and its count in best_storage_qty. The strict &gt; keeps the lowest index
-    ''' on a tie: with 3 sugar and 3 coffee, sugar (1) wins. 999 remains when every count is zero,
-    ''' or when current_player is not 2 to 5. It loops on counter3, not counter1, because it is
-    ''' called from inside counter1 loops.
+    ''' on a tie: with 3 sugar and 3 coffee, sugar (1) wins. A good already stored this turn is
+    ''' skipped, so each warehouse slot takes a different good. 999 remains when every count is
+    ''' zero or stored, or when current_player is not 2 to 5. It loops on counter3, not counter1,
+    ''' because it is called from inside counter1 loops.
     ''' </summary>
     Public Sub determine_best_goods_to_store()
         best_storage_type = 999
         best_storage_qty = 0
         If current_player = 2 Then
             For counter3 = 0 To 4
-                If goods_p2_array(counter3) > best_storage_qty Then
+                If goods_p2_array(counter3) > best_storage_qty And Not is_good_stored(counter3) Then
                     best_storage_type = counter3
                     best_storage_qty = goods_p2_array(counter3)
                 End If
@@ -401,7 +402,7 @@ Partial Public Class Form1
         End If
         If current_player = 3 Then
             For counter3 = 0 To 4
-                If goods_p3_array(counter3) > best_storage_qty Then
+                If goods_p3_array(counter3) > best_storage_qty And Not is_good_stored(counter3) Then
                     best_storage_type = counter3
                     best_storage_qty = goods_p3_array(counter3)
                 End If
@@ -409,7 +410,7 @@ Partial Public Class Form1
         End If
         If current_player = 4 Then
             For counter3 = 0 To 4
-                If goods_p4_array(counter3) > best_storage_qty Then
+                If goods_p4_array(counter3) > best_storage_qty And Not is_good_stored(counter3) Then
                     best_storage_type = counter3
                     best_storage_qty = goods_p4_array(counter3)
                 End If
@@ -417,13 +418,29 @@ Partial Public Class Form1
         End If
         If current_player = 5 Then
             For counter3 = 0 To 4
-                If goods_p5_array(counter3) > best_storage_qty Then
+                If goods_p5_array(counter3) > best_storage_qty And Not is_good_stored(counter3) Then
                     best_storage_type = counter3
                     best_storage_qty = goods_p5_array(counter3)
                 End If
             Next counter3
         End If
     End Sub
+
+    Private Function is_good_stored(ByVal good_index As Long) As Boolean
+        Select Case good_index
+            Case 0
+                Return stored_indigo
+            Case 1
+                Return stored_sugar
+            Case 2
+                Return stored_corn
+            Case 3
+                Return stored_tobacco
+            Case 4
+                Return stored_coffee
+        End Select
+        Return False
+    End Function
 
     Public Sub process_p2_dumping()
         ' These flags are shared fields also used by process_p3_dumping, so each call starts them
@@ -486,10 +503,11 @@ Partial Public Class Form1
             generate_random1(1, 100)
             ' Bands on the draw: above 60 keeps coffee, 41 to 59 tobacco, 31 to 39 corn, 21 to 29
             ' sugar, 11 to 19 indigo. A draw of exactly 60, 40, 30 or 20, or of 10 and below,
-            ' matches no band. Neither does a band whose good has no barrels. In both cases the
-            ' loop draws again, and it only ends on a hit. Each test also checks Not done_dumping,
-            ' since all five Ifs run after a hit and only one free barrel may be kept per pass.
-            If random1 > 60 And goods_p2_array(4) > 0 And Not done_dumping Then
+            ' matches no band. Neither does a band whose good has no barrels or is already
+            ' stored. In both cases the loop draws again, and it only ends on a hit. Each test
+            ' also checks Not done_dumping, since all five Ifs run after a hit and only one free
+            ' barrel may be kept per pass.
+            If random1 > 60 And goods_p2_array(4) > 0 And Not stored_coffee And Not done_dumping Then
                 ' Keeping one barrel sends everything above one to the bank. With 5 coffee, 4 go
                 ' to the bank and 1 stays.
                 goods_p2_array(4) = goods_p2_array(4) - 1
@@ -499,7 +517,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p2_name & " is storing a free barrel of Coffee.", "role_captain")
             End If
-            If random1 > 40 And random1 < 60 And goods_p2_array(3) > 0 And Not done_dumping Then
+            If random1 > 40 And random1 < 60 And goods_p2_array(3) > 0 And Not stored_tobacco And Not done_dumping Then
                 goods_p2_array(3) = goods_p2_array(3) - 1
                 goods_bank_array(3) = goods_bank_array(3) + goods_p2_array(3)
                 goods_p2_array(3) = 1
@@ -507,7 +525,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p2_name & " is storing a free barrel of Tobacco.", "role_captain")
             End If
-            If random1 > 30 And random1 < 40 And goods_p2_array(2) > 0 And Not done_dumping Then
+            If random1 > 30 And random1 < 40 And goods_p2_array(2) > 0 And Not stored_corn And Not done_dumping Then
                 goods_p2_array(2) = goods_p2_array(2) - 1
                 goods_bank_array(2) = goods_bank_array(2) + goods_p2_array(2)
                 goods_p2_array(2) = 1
@@ -515,7 +533,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p2_name & " is storing a free barrel of Corn.", "role_captain")
             End If
-            If random1 > 20 And random1 < 30 And goods_p2_array(1) > 0 And Not done_dumping Then
+            If random1 > 20 And random1 < 30 And goods_p2_array(1) > 0 And Not stored_sugar And Not done_dumping Then
                 goods_p2_array(1) = goods_p2_array(1) - 1
                 goods_bank_array(1) = goods_bank_array(1) + goods_p2_array(1)
                 goods_p2_array(1) = 1
@@ -523,7 +541,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p2_name & " is storing a free barrel of Sugar.", "role_captain")
             End If
-            If random1 > 10 And random1 < 20 And goods_p2_array(0) > 0 And Not done_dumping Then
+            If random1 > 10 And random1 < 20 And goods_p2_array(0) > 0 And Not stored_indigo And Not done_dumping Then
                 goods_p2_array(0) = goods_p2_array(0) - 1
                 goods_bank_array(0) = goods_bank_array(0) + goods_p2_array(0)
                 goods_p2_array(0) = 1
@@ -612,7 +630,7 @@ Partial Public Class Form1
         End If
         Do Until done_dumping
             generate_random1(1, 100)
-            If random1 > 60 And goods_p3_array(4) > 0 And Not done_dumping Then
+            If random1 > 60 And goods_p3_array(4) > 0 And Not stored_coffee And Not done_dumping Then
                 goods_p3_array(4) = goods_p3_array(4) - 1
                 goods_bank_array(4) = goods_bank_array(4) + goods_p3_array(4)
                 goods_p3_array(4) = 1
@@ -620,7 +638,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p3_name & " is storing a free barrel of Coffee.", "role_captain")
             End If
-            If random1 > 40 And random1 < 60 And goods_p3_array(3) > 0 And Not done_dumping Then
+            If random1 > 40 And random1 < 60 And goods_p3_array(3) > 0 And Not stored_tobacco And Not done_dumping Then
                 goods_p3_array(3) = goods_p3_array(3) - 1
                 goods_bank_array(3) = goods_bank_array(3) + goods_p3_array(3)
                 goods_p3_array(3) = 1
@@ -628,7 +646,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p3_name & " is storing a free barrel of Tobacco.", "role_captain")
             End If
-            If random1 > 30 And random1 < 40 And goods_p3_array(2) > 0 And Not done_dumping Then
+            If random1 > 30 And random1 < 40 And goods_p3_array(2) > 0 And Not stored_corn And Not done_dumping Then
                 goods_p3_array(2) = goods_p3_array(2) - 1
                 goods_bank_array(2) = goods_bank_array(2) + goods_p3_array(2)
                 goods_p3_array(2) = 1
@@ -636,7 +654,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p3_name & " is storing a free barrel of Corn.", "role_captain")
             End If
-            If random1 > 20 And random1 < 30 And goods_p3_array(1) > 0 And Not done_dumping Then
+            If random1 > 20 And random1 < 30 And goods_p3_array(1) > 0 And Not stored_sugar And Not done_dumping Then
                 goods_p3_array(1) = goods_p3_array(1) - 1
                 goods_bank_array(1) = goods_bank_array(1) + goods_p3_array(1)
                 goods_p3_array(1) = 1
@@ -644,7 +662,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p3_name & " is storing a free barrel of Sugar.", "role_captain")
             End If
-            If random1 > 10 And random1 < 20 And goods_p3_array(0) > 0 And Not done_dumping Then
+            If random1 > 10 And random1 < 20 And goods_p3_array(0) > 0 And Not stored_indigo And Not done_dumping Then
                 goods_p3_array(0) = goods_p3_array(0) - 1
                 goods_bank_array(0) = goods_bank_array(0) + goods_p3_array(0)
                 goods_p3_array(0) = 1
