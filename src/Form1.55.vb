@@ -144,8 +144,8 @@ Partial Public Class Form1
         ' Nothing happens until player 1 has picked the extra Craftsman good.
         If p1_chose_extra_good = True Then
             done_choosing_craftsman_button.Text = "Done Choosing"
-            done_choosing_craftsman_button.Visible = True
-            done_choosing_craftsman_button.Enabled = True
+            done_choosing_craftsman_button.Visible = False
+            done_choosing_craftsman_button.Enabled = False
             infobox_role("You are now done choosing your extra production good.", "role_craftsman")
             next_turn_button.Text = "End Turn"
             next_turn_button.Visible = True
