@@ -62,13 +62,13 @@ Partial Public Class Form1
             done_dumping = True
 
         End If
-        ' Keeps drawing until a draw lands on a range whose good the player holds. The ranges are
-        ' above 60 Coffee, 41-59 Tobacco, 31-39 Corn, 21-29 Sugar and 11-19 Indigo. Draws of 1-10,
-        ' 20, 30, 40 and 60 match nothing and just draw again.
+        ' Keeps drawing until a draw lands on a range whose good the player holds and has not
+        ' stored. The ranges are above 60 Coffee, 41-59 Tobacco, 31-39 Corn, 21-29 Sugar and
+        ' 11-19 Indigo. Draws of 1-10, 20, 30, 40 and 60 match nothing and just draw again.
         Do Until done_dumping = True
 
             generate_random1(1, 100)
-            If random1 > 60 And goods_p4_array(4) > 0 And done_dumping = False Then
+            If random1 > 60 And goods_p4_array(4) > 0 And stored_coffee = False And done_dumping = False Then
                 ' Keeps one barrel and returns the rest. With 4 Coffee, 3 go to the bank and the
                 ' player is left holding 1.
                 goods_p4_array(4) = goods_p4_array(4) - 1
@@ -78,7 +78,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p4_name + " is storing a free barrel of Coffee.", "role_captain")
             End If
-            If random1 > 40 And random1 < 60 And goods_p4_array(3) > 0 And done_dumping = False Then
+            If random1 > 40 And random1 < 60 And goods_p4_array(3) > 0 And stored_tobacco = False And done_dumping = False Then
                 goods_p4_array(3) = goods_p4_array(3) - 1
                 goods_bank_array(3) = goods_bank_array(3) + goods_p4_array(3)
                 goods_p4_array(3) = 1
@@ -86,7 +86,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p4_name + " is storing a free barrel of Tobacco.", "role_captain")
             End If
-            If random1 > 30 And random1 < 40 And goods_p4_array(2) > 0 And done_dumping = False Then
+            If random1 > 30 And random1 < 40 And goods_p4_array(2) > 0 And stored_corn = False And done_dumping = False Then
                 goods_p4_array(2) = goods_p4_array(2) - 1
                 goods_bank_array(2) = goods_bank_array(2) + goods_p4_array(2)
                 goods_p4_array(2) = 1
@@ -94,7 +94,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p4_name + " is storing a free barrel of Corn.", "role_captain")
             End If
-            If random1 > 20 And random1 < 30 And goods_p4_array(1) > 0 And done_dumping = False Then
+            If random1 > 20 And random1 < 30 And goods_p4_array(1) > 0 And stored_sugar = False And done_dumping = False Then
                 goods_p4_array(1) = goods_p4_array(1) - 1
                 goods_bank_array(1) = goods_bank_array(1) + goods_p4_array(1)
                 goods_p4_array(1) = 1
@@ -102,7 +102,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p4_name + " is storing a free barrel of Sugar.", "role_captain")
             End If
-            If random1 > 10 And random1 < 20 And goods_p4_array(0) > 0 And done_dumping = False Then
+            If random1 > 10 And random1 < 20 And goods_p4_array(0) > 0 And stored_indigo = False And done_dumping = False Then
                 goods_p4_array(0) = goods_p4_array(0) - 1
                 goods_bank_array(0) = goods_bank_array(0) + goods_p4_array(0)
                 goods_p4_array(0) = 1
@@ -201,7 +201,7 @@ Partial Public Class Form1
         Do Until done_dumping = True
 
             generate_random1(1, 100)
-            If random1 > 60 And goods_p5_array(4) > 0 And done_dumping = False Then
+            If random1 > 60 And goods_p5_array(4) > 0 And stored_coffee = False And done_dumping = False Then
                 goods_p5_array(4) = goods_p5_array(4) - 1
                 goods_bank_array(4) = goods_bank_array(4) + goods_p5_array(4)
                 goods_p5_array(4) = 1
@@ -209,7 +209,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p5_name + " is storing a free barrel of Coffee.", "role_captain")
             End If
-            If random1 > 40 And random1 < 60 And goods_p5_array(3) > 0 And done_dumping = False Then
+            If random1 > 40 And random1 < 60 And goods_p5_array(3) > 0 And stored_tobacco = False And done_dumping = False Then
                 goods_p5_array(3) = goods_p5_array(3) - 1
                 goods_bank_array(3) = goods_bank_array(3) + goods_p5_array(3)
                 goods_p5_array(3) = 1
@@ -217,7 +217,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p5_name + " is storing a free barrel of Tobacco.", "role_captain")
             End If
-            If random1 > 30 And random1 < 40 And goods_p5_array(2) > 0 And done_dumping = False Then
+            If random1 > 30 And random1 < 40 And goods_p5_array(2) > 0 And stored_corn = False And done_dumping = False Then
                 goods_p5_array(2) = goods_p5_array(2) - 1
                 goods_bank_array(2) = goods_bank_array(2) + goods_p5_array(2)
                 goods_p5_array(2) = 1
@@ -225,7 +225,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p5_name + " is storing a free barrel of Corn.", "role_captain")
             End If
-            If random1 > 20 And random1 < 30 And goods_p5_array(1) > 0 And done_dumping = False Then
+            If random1 > 20 And random1 < 30 And goods_p5_array(1) > 0 And stored_sugar = False And done_dumping = False Then
                 goods_p5_array(1) = goods_p5_array(1) - 1
                 goods_bank_array(1) = goods_bank_array(1) + goods_p5_array(1)
                 goods_p5_array(1) = 1
@@ -233,7 +233,7 @@ Partial Public Class Form1
                 done_dumping = True
                 infobox_role(p5_name + " is storing a free barrel of Sugar.", "role_captain")
             End If
-            If random1 > 10 And random1 < 20 And goods_p5_array(0) > 0 And done_dumping = False Then
+            If random1 > 10 And random1 < 20 And goods_p5_array(0) > 0 And stored_indigo = False And done_dumping = False Then
                 goods_p5_array(0) = goods_p5_array(0) - 1
                 goods_bank_array(0) = goods_bank_array(0) + goods_p5_array(0)
                 goods_p5_array(0) = 1
