@@ -218,13 +218,12 @@ Partial Public Class Form1
             Else
                 discount1 = 0
             End If
-            ' Each manned quarry gives 1 off, for up to 4. A count outside 0 to 4 matches no line
-            ' and leaves discount2 at the 0 set above.
+            ' Each manned quarry gives 1 off, for up to 4: a count of 4 or more gives 4.
             If num_manned_quarries_p2 = 0 Then discount2 = 0
             If num_manned_quarries_p2 = 1 Then discount2 = 1
             If num_manned_quarries_p2 = 2 Then discount2 = 2
             If num_manned_quarries_p2 = 3 Then discount2 = 3
-            If num_manned_quarries_p2 = 4 Then discount2 = 4
+            If num_manned_quarries_p2 >= 4 Then discount2 = 4
             ' Example: role chooser with 3 manned quarries pays 10 - 1 - 3 = 6. The clamp keeps
             ' the cost from going below 0.
             If 10 - discount1 - discount2 < 0 Then build_final_cost = 0 Else build_final_cost = 10 - discount1 - discount2
@@ -243,7 +242,7 @@ Partial Public Class Form1
             If num_manned_quarries_p3 = 1 Then discount2 = 1
             If num_manned_quarries_p3 = 2 Then discount2 = 2
             If num_manned_quarries_p3 = 3 Then discount2 = 3
-            If num_manned_quarries_p3 = 4 Then discount2 = 4
+            If num_manned_quarries_p3 >= 4 Then discount2 = 4
             If 10 - discount1 - discount2 < 0 Then build_final_cost = 0 Else build_final_cost = 10 - discount1 - discount2
 
             If gold_p3 >= build_final_cost Then afford_large = True Else afford_large = False
@@ -259,7 +258,7 @@ Partial Public Class Form1
             If num_manned_quarries_p4 = 1 Then discount2 = 1
             If num_manned_quarries_p4 = 2 Then discount2 = 2
             If num_manned_quarries_p4 = 3 Then discount2 = 3
-            If num_manned_quarries_p4 = 4 Then discount2 = 4
+            If num_manned_quarries_p4 >= 4 Then discount2 = 4
             If 10 - discount1 - discount2 < 0 Then build_final_cost = 0 Else build_final_cost = 10 - discount1 - discount2
 
             If gold_p4 >= build_final_cost Then afford_large = True Else afford_large = False
@@ -275,7 +274,7 @@ Partial Public Class Form1
             If num_manned_quarries_p5 = 1 Then discount2 = 1
             If num_manned_quarries_p5 = 2 Then discount2 = 2
             If num_manned_quarries_p5 = 3 Then discount2 = 3
-            If num_manned_quarries_p5 = 4 Then discount2 = 4
+            If num_manned_quarries_p5 >= 4 Then discount2 = 4
             If 10 - discount1 - discount2 < 0 Then build_final_cost = 0 Else build_final_cost = 10 - discount1 - discount2
 
             If gold_p5 >= build_final_cost Then afford_large = True Else afford_large = False
