@@ -377,19 +377,19 @@ Partial Public Class Form1
             End If
         End If
 
-        ' The preferred empty ship scores its whole free room, not capped by the goods held, so an
-        ' empty ship of capacity 6 scores 6 even when only 1 indigo is held. Only that one empty
+        ' The preferred empty ship likewise scores the smaller of its free room and the goods held,
+        ' so an empty ship of capacity 6 scores 1 when only 1 indigo is held. Only that one empty
         ' ship gets a score, and none is given while a ship of this good is full.
         If indigo_ship_full = False And biggest_empty_ship = "shipa" Then
-            indigo_points_shipa = shipa_array(3)
+            indigo_points_shipa = If(shipa_array(3) >= goods_p2_array(0), goods_p2_array(0), shipa_array(3))
         End If
 
         If indigo_ship_full = False And biggest_empty_ship = "shipb" Then
-            indigo_points_shipb = shipb_array(3)
+            indigo_points_shipb = If(shipb_array(3) >= goods_p2_array(0), goods_p2_array(0), shipb_array(3))
         End If
 
         If indigo_ship_full = False And biggest_empty_ship = "shipc" Then
-            indigo_points_shipc = shipc_array(3)
+            indigo_points_shipc = If(shipc_array(3) >= goods_p2_array(0), goods_p2_array(0), shipc_array(3))
         End If
 
         If sugar_shipnum = 1 And sugar_ship_available = True Then
@@ -414,15 +414,15 @@ Partial Public Class Form1
         End If
 
         If sugar_ship_full = False And biggest_empty_ship = "shipa" Then
-            sugar_points_shipa = shipa_array(3)
+            sugar_points_shipa = If(shipa_array(3) >= goods_p2_array(1), goods_p2_array(1), shipa_array(3))
         End If
 
         If sugar_ship_full = False And biggest_empty_ship = "shipb" Then
-            sugar_points_shipb = shipb_array(3)
+            sugar_points_shipb = If(shipb_array(3) >= goods_p2_array(1), goods_p2_array(1), shipb_array(3))
         End If
 
         If sugar_ship_full = False And biggest_empty_ship = "shipc" Then
-            sugar_points_shipc = shipc_array(3)
+            sugar_points_shipc = If(shipc_array(3) >= goods_p2_array(1), goods_p2_array(1), shipc_array(3))
         End If
 
         'Corn
@@ -448,15 +448,15 @@ Partial Public Class Form1
         End If
 
         If corn_ship_full = False And biggest_empty_ship = "shipa" Then
-            corn_points_shipa = shipa_array(3)
+            corn_points_shipa = If(shipa_array(3) >= goods_p2_array(2), goods_p2_array(2), shipa_array(3))
         End If
 
         If corn_ship_full = False And biggest_empty_ship = "shipb" Then
-            corn_points_shipb = shipb_array(3)
+            corn_points_shipb = If(shipb_array(3) >= goods_p2_array(2), goods_p2_array(2), shipb_array(3))
         End If
 
         If corn_ship_full = False And biggest_empty_ship = "shipc" Then
-            corn_points_shipc = shipc_array(3)
+            corn_points_shipc = If(shipc_array(3) >= goods_p2_array(2), goods_p2_array(2), shipc_array(3))
         End If
 
         'Tobacco
@@ -482,15 +482,15 @@ Partial Public Class Form1
         End If
 
         If tobacco_ship_full = False And biggest_empty_ship = "shipa" Then
-            tobacco_points_shipa = shipa_array(3)
+            tobacco_points_shipa = If(shipa_array(3) >= goods_p2_array(3), goods_p2_array(3), shipa_array(3))
         End If
 
         If tobacco_ship_full = False And biggest_empty_ship = "shipb" Then
-            tobacco_points_shipb = shipb_array(3)
+            tobacco_points_shipb = If(shipb_array(3) >= goods_p2_array(3), goods_p2_array(3), shipb_array(3))
         End If
 
         If tobacco_ship_full = False And biggest_empty_ship = "shipc" Then
-            tobacco_points_shipc = shipc_array(3)
+            tobacco_points_shipc = If(shipc_array(3) >= goods_p2_array(3), goods_p2_array(3), shipc_array(3))
         End If
 
         'Coffee
@@ -516,15 +516,15 @@ Partial Public Class Form1
         End If
 
         If coffee_ship_full = False And biggest_empty_ship = "shipa" Then
-            coffee_points_shipa = shipa_array(3)
+            coffee_points_shipa = If(shipa_array(3) >= goods_p2_array(4), goods_p2_array(4), shipa_array(3))
         End If
 
         If coffee_ship_full = False And biggest_empty_ship = "shipb" Then
-            coffee_points_shipb = shipb_array(3)
+            coffee_points_shipb = If(shipb_array(3) >= goods_p2_array(4), goods_p2_array(4), shipb_array(3))
         End If
 
         If coffee_ship_full = False And biggest_empty_ship = "shipc" Then
-            coffee_points_shipc = shipc_array(3)
+            coffee_points_shipc = If(shipc_array(3) >= goods_p2_array(4), goods_p2_array(4), shipc_array(3))
         End If
 
         'this looks at the case if captain is played

@@ -36,16 +36,16 @@ Partial Public Class Form1
             End If
         End If
         ' These checks run after the capped scores for the crop. When the crop's ship is not full,
-        ' the score for the biggest empty ship is overwritten here, and the capped value is lost
-        ' if both target the same ship.
+        ' the score for the biggest empty ship is overwritten here, capped by the goods held in
+        ' the same way.
         If indigo_ship_full = False And biggest_empty_ship = "shipa" Then
-            indigo_points_shipa = shipa_array(3)
+            indigo_points_shipa = If(shipa_array(3) >= goods_p3_array(0), goods_p3_array(0), shipa_array(3))
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipb" Then
-            indigo_points_shipb = shipb_array(3)
+            indigo_points_shipb = If(shipb_array(3) >= goods_p3_array(0), goods_p3_array(0), shipb_array(3))
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipc" Then
-            indigo_points_shipc = shipc_array(3)
+            indigo_points_shipc = If(shipc_array(3) >= goods_p3_array(0), goods_p3_array(0), shipc_array(3))
         End If
         ' Sugar, corn, tobacco and coffee repeat the indigo pattern. Each uses its own goods index
         ' and its own shipnum, available and full flags.
@@ -71,13 +71,13 @@ Partial Public Class Form1
             End If
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipa" Then
-            sugar_points_shipa = shipa_array(3)
+            sugar_points_shipa = If(shipa_array(3) >= goods_p3_array(1), goods_p3_array(1), shipa_array(3))
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipb" Then
-            sugar_points_shipb = shipb_array(3)
+            sugar_points_shipb = If(shipb_array(3) >= goods_p3_array(1), goods_p3_array(1), shipb_array(3))
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipc" Then
-            sugar_points_shipc = shipc_array(3)
+            sugar_points_shipc = If(shipc_array(3) >= goods_p3_array(1), goods_p3_array(1), shipc_array(3))
         End If
         If corn_shipnum = 1 And corn_ship_available = True Then
             If shipa_array(3) >= goods_p3_array(2) Then
@@ -101,13 +101,13 @@ Partial Public Class Form1
             End If
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipa" Then
-            corn_points_shipa = shipa_array(3)
+            corn_points_shipa = If(shipa_array(3) >= goods_p3_array(2), goods_p3_array(2), shipa_array(3))
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipb" Then
-            corn_points_shipb = shipb_array(3)
+            corn_points_shipb = If(shipb_array(3) >= goods_p3_array(2), goods_p3_array(2), shipb_array(3))
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipc" Then
-            corn_points_shipc = shipc_array(3)
+            corn_points_shipc = If(shipc_array(3) >= goods_p3_array(2), goods_p3_array(2), shipc_array(3))
         End If
         If tobacco_shipnum = 1 And tobacco_ship_available = True Then
             If shipa_array(3) >= goods_p3_array(3) Then
@@ -131,13 +131,13 @@ Partial Public Class Form1
             End If
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipa" Then
-            tobacco_points_shipa = shipa_array(3)
+            tobacco_points_shipa = If(shipa_array(3) >= goods_p3_array(3), goods_p3_array(3), shipa_array(3))
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipb" Then
-            tobacco_points_shipb = shipb_array(3)
+            tobacco_points_shipb = If(shipb_array(3) >= goods_p3_array(3), goods_p3_array(3), shipb_array(3))
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipc" Then
-            tobacco_points_shipc = shipc_array(3)
+            tobacco_points_shipc = If(shipc_array(3) >= goods_p3_array(3), goods_p3_array(3), shipc_array(3))
         End If
         If coffee_shipnum = 1 And coffee_ship_available = True Then
             If shipa_array(3) >= goods_p3_array(4) Then
@@ -161,13 +161,13 @@ Partial Public Class Form1
             End If
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipa" Then
-            coffee_points_shipa = shipa_array(3)
+            coffee_points_shipa = If(shipa_array(3) >= goods_p3_array(4), goods_p3_array(4), shipa_array(3))
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipb" Then
-            coffee_points_shipb = shipb_array(3)
+            coffee_points_shipb = If(shipb_array(3) >= goods_p3_array(4), goods_p3_array(4), shipb_array(3))
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipc" Then
-            coffee_points_shipc = shipc_array(3)
+            coffee_points_shipc = If(shipc_array(3) >= goods_p3_array(4), goods_p3_array(4), shipc_array(3))
         End If
         ' Wharf scores take every unit held with no room cap, because the wharf has no ship
         ' capacity. With 6 coffee held, coffee_points_wharf is 6.
@@ -408,13 +408,13 @@ Partial Public Class Form1
         ' Runs after the capped indigo scores and can overwrite the biggest empty ship's score,
         ' exactly as in the third-player version.
         If indigo_ship_full = False And biggest_empty_ship = "shipa" Then
-            indigo_points_shipa = shipa_array(3)
+            indigo_points_shipa = If(shipa_array(3) >= goods_p4_array(0), goods_p4_array(0), shipa_array(3))
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipb" Then
-            indigo_points_shipb = shipb_array(3)
+            indigo_points_shipb = If(shipb_array(3) >= goods_p4_array(0), goods_p4_array(0), shipb_array(3))
         End If
         If indigo_ship_full = False And biggest_empty_ship = "shipc" Then
-            indigo_points_shipc = shipc_array(3)
+            indigo_points_shipc = If(shipc_array(3) >= goods_p4_array(0), goods_p4_array(0), shipc_array(3))
         End If
 
 		If sugar_shipnum = 1 And sugar_ship_available = True Then
@@ -441,13 +441,13 @@ Partial Public Class Form1
             End If
 		End If
         If sugar_ship_full = False And biggest_empty_ship = "shipa" Then
-            sugar_points_shipa = shipa_array(3)
+            sugar_points_shipa = If(shipa_array(3) >= goods_p4_array(1), goods_p4_array(1), shipa_array(3))
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipb" Then
-            sugar_points_shipb = shipb_array(3)
+            sugar_points_shipb = If(shipb_array(3) >= goods_p4_array(1), goods_p4_array(1), shipb_array(3))
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipc" Then
-            sugar_points_shipc = shipc_array(3)
+            sugar_points_shipc = If(shipc_array(3) >= goods_p4_array(1), goods_p4_array(1), shipc_array(3))
         End If
 
 
@@ -473,13 +473,13 @@ Partial Public Class Form1
             End If
 		End If
         If corn_ship_full = False And biggest_empty_ship = "shipa" Then
-            corn_points_shipa = shipa_array(3)
+            corn_points_shipa = If(shipa_array(3) >= goods_p4_array(2), goods_p4_array(2), shipa_array(3))
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipb" Then
-            corn_points_shipb = shipb_array(3)
+            corn_points_shipb = If(shipb_array(3) >= goods_p4_array(2), goods_p4_array(2), shipb_array(3))
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipc" Then
-            corn_points_shipc = shipc_array(3)
+            corn_points_shipc = If(shipc_array(3) >= goods_p4_array(2), goods_p4_array(2), shipc_array(3))
         End If
 
 		If tobacco_shipnum = 1 And tobacco_ship_available = True Then
@@ -504,13 +504,13 @@ Partial Public Class Form1
             End If
 		End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipa" Then
-            tobacco_points_shipa = shipa_array(3)
+            tobacco_points_shipa = If(shipa_array(3) >= goods_p4_array(3), goods_p4_array(3), shipa_array(3))
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipb" Then
-            tobacco_points_shipb = shipb_array(3)
+            tobacco_points_shipb = If(shipb_array(3) >= goods_p4_array(3), goods_p4_array(3), shipb_array(3))
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipc" Then
-            tobacco_points_shipc = shipc_array(3)
+            tobacco_points_shipc = If(shipc_array(3) >= goods_p4_array(3), goods_p4_array(3), shipc_array(3))
         End If
 
 		If coffee_shipnum = 1 And coffee_ship_available = True Then
@@ -535,13 +535,13 @@ Partial Public Class Form1
             End If
 		End If
         If coffee_ship_full = False And biggest_empty_ship = "shipa" Then
-            coffee_points_shipa = shipa_array(3)
+            coffee_points_shipa = If(shipa_array(3) >= goods_p4_array(4), goods_p4_array(4), shipa_array(3))
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipb" Then
-            coffee_points_shipb = shipb_array(3)
+            coffee_points_shipb = If(shipb_array(3) >= goods_p4_array(4), goods_p4_array(4), shipb_array(3))
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipc" Then
-            coffee_points_shipc = shipc_array(3)
+            coffee_points_shipc = If(shipc_array(3) >= goods_p4_array(4), goods_p4_array(4), shipc_array(3))
         End If
 
 		' Uncapped wharf scores for the fourth player, using the same index order: 2 corn, 0

@@ -281,13 +281,13 @@ Partial Public Class Form1
             End If
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipa" Then
-            sugar_points_shipa = shipa_array(3)
+            sugar_points_shipa = If(shipa_array(3) >= goods_p5_array(1), goods_p5_array(1), shipa_array(3))
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipb" Then
-            sugar_points_shipb = shipb_array(3)
+            sugar_points_shipb = If(shipb_array(3) >= goods_p5_array(1), goods_p5_array(1), shipb_array(3))
         End If
         If sugar_ship_full = False And biggest_empty_ship = "shipc" Then
-            sugar_points_shipc = shipc_array(3)
+            sugar_points_shipc = If(shipc_array(3) >= goods_p5_array(1), goods_p5_array(1), shipc_array(3))
         End If
 
         'corn
@@ -313,13 +313,13 @@ Partial Public Class Form1
             End If
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipa" Then
-            corn_points_shipa = shipa_array(3)
+            corn_points_shipa = If(shipa_array(3) >= goods_p5_array(2), goods_p5_array(2), shipa_array(3))
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipb" Then
-            corn_points_shipb = shipb_array(3)
+            corn_points_shipb = If(shipb_array(3) >= goods_p5_array(2), goods_p5_array(2), shipb_array(3))
         End If
         If corn_ship_full = False And biggest_empty_ship = "shipc" Then
-            corn_points_shipc = shipc_array(3)
+            corn_points_shipc = If(shipc_array(3) >= goods_p5_array(2), goods_p5_array(2), shipc_array(3))
         End If
         'tobacco
         If tobacco_shipnum = 1 And tobacco_ship_available = True Then
@@ -344,13 +344,13 @@ Partial Public Class Form1
             End If
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipa" Then
-            tobacco_points_shipa = shipa_array(3)
+            tobacco_points_shipa = If(shipa_array(3) >= goods_p5_array(3), goods_p5_array(3), shipa_array(3))
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipb" Then
-            tobacco_points_shipb = shipb_array(3)
+            tobacco_points_shipb = If(shipb_array(3) >= goods_p5_array(3), goods_p5_array(3), shipb_array(3))
         End If
         If tobacco_ship_full = False And biggest_empty_ship = "shipc" Then
-            tobacco_points_shipc = shipc_array(3)
+            tobacco_points_shipc = If(shipc_array(3) >= goods_p5_array(3), goods_p5_array(3), shipc_array(3))
         End If
         'coffee
 
@@ -376,13 +376,13 @@ Partial Public Class Form1
             End If
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipa" Then
-            coffee_points_shipa = shipa_array(3)
+            coffee_points_shipa = If(shipa_array(3) >= goods_p5_array(4), goods_p5_array(4), shipa_array(3))
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipb" Then
-            coffee_points_shipb = shipb_array(3)
+            coffee_points_shipb = If(shipb_array(3) >= goods_p5_array(4), goods_p5_array(4), shipb_array(3))
         End If
         If coffee_ship_full = False And biggest_empty_ship = "shipc" Then
-            coffee_points_shipc = shipc_array(3)
+            coffee_points_shipc = If(shipc_array(3) >= goods_p5_array(4), goods_p5_array(4), shipc_array(3))
         End If
         'wharf
         corn_points_wharf = goods_p5_array(2)
