@@ -29,10 +29,9 @@ Partial Public Class Form1
         '_____________________________________________
         If large_build_spot <> 99 Then
             Call check_for_building(341)
-            If found_building = True Then
+            If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
                 ' The University's colonist comes from the bank first and from the ship only when
-                ' the bank is empty. If both are empty, no colonist is granted but the building is
-                ' still built.
+                ' the bank is empty. If both are empty, the Else branch builds it without one.
                 If colonists_bank_num > 0 Then
                     colonists_bank_num = colonists_bank_num - 1
                     Call infobox_building1(p3_name & "'s manned University granted a colonist for their building.", 341)
@@ -182,7 +181,7 @@ Partial Public Class Form1
     Public Sub p4_process_building(ByVal buildnum)
         '_____________________________________________catches manned University
         Call check_for_building(341)
-        If found_building = True Then
+        If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
             If colonists_bank_num > 0 Then
                 colonists_bank_num = colonists_bank_num - 1
                 Call infobox_building1(p4_name & "'s manned University granted a colonist for their building.", 341)
@@ -224,7 +223,7 @@ Partial Public Class Form1
         '_____________________________________________
         If large_build_spot <> 99 Then
             Call check_for_building(341)
-            If found_building = True Then
+            If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
                 If colonists_bank_num > 0 Then
                     colonists_bank_num = colonists_bank_num - 1
                     Call infobox_building1(p4_name & "'s manned University granted a colonist for their building.", 341)
@@ -354,7 +353,7 @@ Partial Public Class Form1
     Public Sub p5_process_building(ByVal buildnum)
         '_____________________________________________catches manned University
         Call check_for_building(341)
-        If found_building = True Then
+        If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
             If colonists_bank_num > 0 Then
                 colonists_bank_num = colonists_bank_num - 1
                 Call infobox_building1(p5_name & "'s manned University granted a colonist for their building.", 341)
@@ -394,7 +393,7 @@ Partial Public Class Form1
         '_____________________________________________
         If large_build_spot <> 99 Then
             Call check_for_building(341)
-            If found_building = True Then
+            If found_building = True And (colonists_bank_num > 0 Or colonists_ship_num > 0) Then
                 If colonists_bank_num > 0 Then
                     colonists_bank_num = colonists_bank_num - 1
                     Call infobox_building1(p5_name & "'s manned University granted a colonist for their building.", 341)
