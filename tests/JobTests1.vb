@@ -304,6 +304,25 @@ Public Class JobTests1
     End Sub
 
     <Fact>
+    Public Sub Computer_University_mans_a_new_building_only_when_a_colonist_is_left()
+        Play.Run(Sub(p)
+                     p.NewGame(5)
+                     Dim g As PuertoRico.Form1 = p.game
+                     Dim boards()() As Integer = {Nothing, Nothing, g.buildings_p2_array, g.buildings_p3_array, g.buildings_p4_array, g.buildings_p5_array}
+                     g.colonists_bank_num = 0
+                     g.colonists_ship_num = 0
+                     For player As Integer = 2 To 5
+                         boards(player)(5) = 341
+                         Dim colonists As Integer = g.colonists_array(player)
+                         g.current_player = player
+                         CallByName(g, "p" & player & "_process_building", CallType.Method, 110)
+                         Assert.Equal(110, boards(player)(0))
+                         Assert.Equal(colonists, g.colonists_array(player))
+                     Next
+                 End Sub)
+    End Sub
+
+    <Fact>
     Public Sub End_of_round_pays_the_unchosen_roles_and_passes_the_governor()
         Play.Run(Sub(p)
                      p.NewGame(3)

@@ -172,4 +172,21 @@ Public Class JobTests3
                  End Sub)
     End Sub
 
+    <Fact>
+    Public Sub Equal_totals_put_the_higher_tie_breaker_alone_on_top()
+        Play.Run(Sub(p)
+                     NewGame(p, 3)
+                     Dim g As PuertoRico.Form1 = p.game
+                     ' Players 1 and 2 both have 5 VP; player 2 has more doubloons.
+                     g.vpchips_p1 = 5
+                     g.vpchips_p2 = 5
+                     g.vpchips_p3 = 2
+                     g.gold_p1 = 1
+                     g.gold_p2 = 4
+                     g.figure_out_winner()
+                     Assert.Equal(8, g.score_form.GroupBox2.Top)
+                     Assert.Equal(104, g.score_form.GroupBox1.Top)
+                 End Sub)
+    End Sub
+
 End Class

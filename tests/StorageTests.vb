@@ -86,4 +86,17 @@ Public Class StorageTests
                  End Sub)
     End Sub
 
+    ' Player 2's Large Warehouse has two slots: each keeps a kind of its own, whole.
+    <Fact>
+    Public Sub A_computer_large_warehouse_keeps_two_kinds()
+        Play.Run(Sub(p)
+                     Captain_phase_end(p, 2)
+                     p.game.buildings_p2_array(0) = 261
+                     p.Give(p.game.goods_p2_array, 0, 3)
+                     p.Give(p.game.goods_p2_array, 1, 2)
+                     p.game.process_p2_dumping()
+                     Assert.Equal(New Integer() {3, 2, 0, 0, 0}, p.game.goods_p2_array)
+                 End Sub)
+    End Sub
+
 End Class
