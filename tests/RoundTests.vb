@@ -1,7 +1,6 @@
-' Jobs 3-6 and 11-13 of JOBS.md: new game and Start, role choice, settler, mayor, prospector,
-' the computer players' turns and the end of a round. Player 1 sits in seat 1, so it is the
-' first governor.
-Public Class JobTests1
+' New game and Start, role choice, settler, mayor, prospector, the computer players' turns and
+' the end of a round. Player 1 sits in seat 1, so it is the first governor.
+Public Class RoundTests
 
     ' Answers every box as a player who always agrees and builds nothing.
     Private Shared Sub Agree(ByVal p As Play)

@@ -1,4 +1,4 @@
-Public Class JobTests3
+Public Class GameEndAndMenuTests
 
     Private Shared Sub NewGame(ByVal p As Play, ByVal players As Integer)
         p.Start()

@@ -1,5 +1,5 @@
-' Jobs 8 to 10 of JOBS.md: the craftsman, the trader and the captain, played by player 1.
-Public Class JobTests2
+' The craftsman, the trader and the captain, played by player 1.
+Public Class GoodsTests
 
     ' Game > New and Start Game with this many players; in seat 1 player 1 is the governor and
     ' chooses the first role.

@@ -1,4 +1,4 @@
-Public Class SlipTests
+Public Class RuleTests
 
     <Fact>
     Public Sub Large_building_in_slot_16_to_19_scores_its_bonus()
