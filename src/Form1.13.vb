@@ -17,9 +17,9 @@ Partial Public Class Form1
         'Determine ship images and slot positions by number of players.
         If (number_of_players = 3) Then
 
-            shipa_pic.Image = load_slot_image(shipa_pic.Image, "pic/ship4.bmp")
-            shipb_pic.Image = load_slot_image(shipb_pic.Image, "pic/ship5.bmp")
-            shipc_pic.Image = load_slot_image(shipc_pic.Image, "pic/ship6.bmp")
+            shipa_pic.Image = replace_image(shipa_pic.Image, "pic/ship4.bmp")
+            shipb_pic.Image = replace_image(shipb_pic.Image, "pic/ship5.bmp")
+            shipc_pic.Image = replace_image(shipc_pic.Image, "pic/ship6.bmp")
 
             ' Slots sit in a grid two wide. Ships a and c use columns 32 pixels apart (512/544,
             ' 692/724), and ship b uses columns 30 apart (600/630). Rows drop by about the same
@@ -46,9 +46,9 @@ Partial Public Class Form1
 
         If (number_of_players = 4) Then
 
-            shipa_pic.Image = load_slot_image(shipa_pic.Image, "pic/ship5.bmp")
-            shipb_pic.Image = load_slot_image(shipb_pic.Image, "pic/ship6.bmp")
-            shipc_pic.Image = load_slot_image(shipc_pic.Image, "pic/ship7.bmp")
+            shipa_pic.Image = replace_image(shipa_pic.Image, "pic/ship5.bmp")
+            shipb_pic.Image = replace_image(shipb_pic.Image, "pic/ship6.bmp")
+            shipc_pic.Image = replace_image(shipc_pic.Image, "pic/ship7.bmp")
 
             shipa_slot1.Location = New Point(512, 100)
             shipa_slot2.Location = New Point(544, 100)
@@ -74,9 +74,9 @@ Partial Public Class Form1
 
         If (number_of_players = 5) Then
 
-            shipa_pic.Image = load_slot_image(shipa_pic.Image, "pic/ship6.bmp")
-            shipb_pic.Image = load_slot_image(shipb_pic.Image, "pic/ship7.bmp")
-            shipc_pic.Image = load_slot_image(shipc_pic.Image, "pic/ship8.bmp")
+            shipa_pic.Image = replace_image(shipa_pic.Image, "pic/ship6.bmp")
+            shipb_pic.Image = replace_image(shipb_pic.Image, "pic/ship7.bmp")
+            shipc_pic.Image = replace_image(shipc_pic.Image, "pic/ship8.bmp")
 
             shipa_slot1.Location = New Point(512, 106)
             shipa_slot2.Location = New Point(544, 106)
@@ -261,7 +261,7 @@ Partial Public Class Form1
             ' Image.FromFile resolves the relative path against the current working directory and
             ' throws FileNotFoundException if the bitmap is missing, so the pic folder must sit in
             ' that directory.
-            plant_p1_slot1.Image = load_slot_image(plant_p1_slot1.Image, tempstring)
+            plant_p1_slot1.Image = replace_image(plant_p1_slot1.Image, tempstring)
             plant_p1_slot1.Visible = True
         End If
         'Increment counter.
@@ -274,7 +274,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot2.Image = load_slot_image(plant_p1_slot2.Image, tempstring)
+            plant_p1_slot2.Image = replace_image(plant_p1_slot2.Image, tempstring)
             plant_p1_slot2.Visible = True
         End If
         'Increment counter.
@@ -287,7 +287,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot3.Image = load_slot_image(plant_p1_slot3.Image, tempstring)
+            plant_p1_slot3.Image = replace_image(plant_p1_slot3.Image, tempstring)
             plant_p1_slot3.Visible = True
         End If
         'Increment counter.
@@ -300,7 +300,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot4.Image = load_slot_image(plant_p1_slot4.Image, tempstring)
+            plant_p1_slot4.Image = replace_image(plant_p1_slot4.Image, tempstring)
             plant_p1_slot4.Visible = True
         End If
         'Increment counter.
@@ -313,7 +313,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot5.Image = load_slot_image(plant_p1_slot5.Image, tempstring)
+            plant_p1_slot5.Image = replace_image(plant_p1_slot5.Image, tempstring)
             plant_p1_slot5.Visible = True
         End If
         'Increment counter.
@@ -326,7 +326,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot6.Image = load_slot_image(plant_p1_slot6.Image, tempstring)
+            plant_p1_slot6.Image = replace_image(plant_p1_slot6.Image, tempstring)
             plant_p1_slot6.Visible = True
         End If
         'Increment counter.
@@ -339,7 +339,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot7.Image = load_slot_image(plant_p1_slot7.Image, tempstring)
+            plant_p1_slot7.Image = replace_image(plant_p1_slot7.Image, tempstring)
             plant_p1_slot7.Visible = True
         End If
         'Increment counter.
@@ -352,7 +352,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot8.Image = load_slot_image(plant_p1_slot8.Image, tempstring)
+            plant_p1_slot8.Image = replace_image(plant_p1_slot8.Image, tempstring)
             plant_p1_slot8.Visible = True
         End If
         'Increment counter.
@@ -365,7 +365,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot9.Image = load_slot_image(plant_p1_slot9.Image, tempstring)
+            plant_p1_slot9.Image = replace_image(plant_p1_slot9.Image, tempstring)
             plant_p1_slot9.Visible = True
         End If
         'Increment counter.
@@ -378,7 +378,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot10.Image = load_slot_image(plant_p1_slot10.Image, tempstring)
+            plant_p1_slot10.Image = replace_image(plant_p1_slot10.Image, tempstring)
             plant_p1_slot10.Visible = True
         End If
         'Increment counter.
@@ -391,7 +391,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot11.Image = load_slot_image(plant_p1_slot11.Image, tempstring)
+            plant_p1_slot11.Image = replace_image(plant_p1_slot11.Image, tempstring)
             plant_p1_slot11.Visible = True
         End If
         'Increment counter.
@@ -404,7 +404,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p1_array(counter1)).Chars(1) + Str(plantations_p1_array(counter1)).Chars(2) + ".bmp"
-            plant_p1_slot12.Image = load_slot_image(plant_p1_slot12.Image, tempstring)
+            plant_p1_slot12.Image = replace_image(plant_p1_slot12.Image, tempstring)
             plant_p1_slot12.Visible = True
         End If
 
@@ -430,7 +430,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot1.Image = load_slot_image(player2_form.plant_p2_slot1.Image, tempstring)
+            player2_form.plant_p2_slot1.Image = replace_image(player2_form.plant_p2_slot1.Image, tempstring)
             player2_form.plant_p2_slot1.Visible = True
         End If
         'Increment counter.
@@ -443,7 +443,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot2.Image = load_slot_image(player2_form.plant_p2_slot2.Image, tempstring)
+            player2_form.plant_p2_slot2.Image = replace_image(player2_form.plant_p2_slot2.Image, tempstring)
             player2_form.plant_p2_slot2.Visible = True
         End If
         'Increment counter.
@@ -456,7 +456,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot3.Image = load_slot_image(player2_form.plant_p2_slot3.Image, tempstring)
+            player2_form.plant_p2_slot3.Image = replace_image(player2_form.plant_p2_slot3.Image, tempstring)
             player2_form.plant_p2_slot3.Visible = True
         End If
         'Increment counter.
@@ -469,7 +469,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot4.Image = load_slot_image(player2_form.plant_p2_slot4.Image, tempstring)
+            player2_form.plant_p2_slot4.Image = replace_image(player2_form.plant_p2_slot4.Image, tempstring)
             player2_form.plant_p2_slot4.Visible = True
         End If
         'Increment counter.
@@ -482,7 +482,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot5.Image = load_slot_image(player2_form.plant_p2_slot5.Image, tempstring)
+            player2_form.plant_p2_slot5.Image = replace_image(player2_form.plant_p2_slot5.Image, tempstring)
             player2_form.plant_p2_slot5.Visible = True
         End If
         'Increment counter.
@@ -495,7 +495,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot6.Image = load_slot_image(player2_form.plant_p2_slot6.Image, tempstring)
+            player2_form.plant_p2_slot6.Image = replace_image(player2_form.plant_p2_slot6.Image, tempstring)
             player2_form.plant_p2_slot6.Visible = True
         End If
         'Increment counter.
@@ -508,7 +508,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot7.Image = load_slot_image(player2_form.plant_p2_slot7.Image, tempstring)
+            player2_form.plant_p2_slot7.Image = replace_image(player2_form.plant_p2_slot7.Image, tempstring)
             player2_form.plant_p2_slot7.Visible = True
         End If
         'Increment counter.
@@ -521,7 +521,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot8.Image = load_slot_image(player2_form.plant_p2_slot8.Image, tempstring)
+            player2_form.plant_p2_slot8.Image = replace_image(player2_form.plant_p2_slot8.Image, tempstring)
             player2_form.plant_p2_slot8.Visible = True
         End If
         'Increment counter.
@@ -534,7 +534,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot9.Image = load_slot_image(player2_form.plant_p2_slot9.Image, tempstring)
+            player2_form.plant_p2_slot9.Image = replace_image(player2_form.plant_p2_slot9.Image, tempstring)
             player2_form.plant_p2_slot9.Visible = True
         End If
         'Increment counter.
@@ -547,7 +547,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot10.Image = load_slot_image(player2_form.plant_p2_slot10.Image, tempstring)
+            player2_form.plant_p2_slot10.Image = replace_image(player2_form.plant_p2_slot10.Image, tempstring)
             player2_form.plant_p2_slot10.Visible = True
         End If
         'Increment counter.
@@ -560,7 +560,7 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot11.Image = load_slot_image(player2_form.plant_p2_slot11.Image, tempstring)
+            player2_form.plant_p2_slot11.Image = replace_image(player2_form.plant_p2_slot11.Image, tempstring)
             player2_form.plant_p2_slot11.Visible = True
         End If
         'Increment counter.
@@ -573,14 +573,14 @@ Partial Public Class Form1
         Else
             'Determine the appropriate image to display.
             tempstring = "pic/" + Str(plantations_p2_array(counter1)).Chars(1) + Str(plantations_p2_array(counter1)).Chars(2) + ".bmp"
-            player2_form.plant_p2_slot12.Image = load_slot_image(player2_form.plant_p2_slot12.Image, tempstring)
+            player2_form.plant_p2_slot12.Image = replace_image(player2_form.plant_p2_slot12.Image, tempstring)
             player2_form.plant_p2_slot12.Visible = True
         End If
 
     End Sub
 
     ' Loads the picture at path, then disposes the image it replaces so its handle and file are released.
-    Private Function load_slot_image(ByVal old_image As Image, ByVal path As String) As Image
+    Private Function replace_image(ByVal old_image As Image, ByVal path As String) As Image
         Dim new_image As Image = Image.FromFile(path)
         If old_image IsNot Nothing Then old_image.Dispose()
         Return new_image

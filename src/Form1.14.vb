@@ -30,7 +30,7 @@ Partial Public Class Form1
             ' The path is relative, so it resolves against the process's current directory, not
             ' necessarily the executable's folder. FromFile throws FileNotFoundException when the
             ' picture is missing, and the file stays open while the image is in use.
-            player3_form.plant_p3_slot1.Image = load_slot_image(player3_form.plant_p3_slot1.Image, tempstring)
+            player3_form.plant_p3_slot1.Image = replace_image(player3_form.plant_p3_slot1.Image, tempstring)
 
             ' Visible has to be set on every non-empty pass, because a slot hidden by an earlier
             ' update would otherwise stay hidden.
@@ -46,7 +46,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot2.Image = load_slot_image(player3_form.plant_p3_slot2.Image, tempstring)
+            player3_form.plant_p3_slot2.Image = replace_image(player3_form.plant_p3_slot2.Image, tempstring)
 
             player3_form.plant_p3_slot2.Visible = True
         End If
@@ -59,7 +59,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot3.Image = load_slot_image(player3_form.plant_p3_slot3.Image, tempstring)
+            player3_form.plant_p3_slot3.Image = replace_image(player3_form.plant_p3_slot3.Image, tempstring)
 
             player3_form.plant_p3_slot3.Visible = True
         End If
@@ -72,7 +72,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot4.Image = load_slot_image(player3_form.plant_p3_slot4.Image, tempstring)
+            player3_form.plant_p3_slot4.Image = replace_image(player3_form.plant_p3_slot4.Image, tempstring)
 
             player3_form.plant_p3_slot4.Visible = True
         End If
@@ -85,7 +85,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot5.Image = load_slot_image(player3_form.plant_p3_slot5.Image, tempstring)
+            player3_form.plant_p3_slot5.Image = replace_image(player3_form.plant_p3_slot5.Image, tempstring)
 
             player3_form.plant_p3_slot5.Visible = True
         End If
@@ -98,7 +98,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot6.Image = load_slot_image(player3_form.plant_p3_slot6.Image, tempstring)
+            player3_form.plant_p3_slot6.Image = replace_image(player3_form.plant_p3_slot6.Image, tempstring)
 
             player3_form.plant_p3_slot6.Visible = True
         End If
@@ -111,7 +111,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot7.Image = load_slot_image(player3_form.plant_p3_slot7.Image, tempstring)
+            player3_form.plant_p3_slot7.Image = replace_image(player3_form.plant_p3_slot7.Image, tempstring)
 
             player3_form.plant_p3_slot7.Visible = True
         End If
@@ -125,7 +125,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot8.Image = load_slot_image(player3_form.plant_p3_slot8.Image, tempstring)
+            player3_form.plant_p3_slot8.Image = replace_image(player3_form.plant_p3_slot8.Image, tempstring)
 
             player3_form.plant_p3_slot8.Visible = True
         End If
@@ -138,7 +138,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot9.Image = load_slot_image(player3_form.plant_p3_slot9.Image, tempstring)
+            player3_form.plant_p3_slot9.Image = replace_image(player3_form.plant_p3_slot9.Image, tempstring)
 
             player3_form.plant_p3_slot9.Visible = True
         End If
@@ -151,7 +151,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot10.Image = load_slot_image(player3_form.plant_p3_slot10.Image, tempstring)
+            player3_form.plant_p3_slot10.Image = replace_image(player3_form.plant_p3_slot10.Image, tempstring)
 
             player3_form.plant_p3_slot10.Visible = True
         End If
@@ -164,7 +164,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot11.Image = load_slot_image(player3_form.plant_p3_slot11.Image, tempstring)
+            player3_form.plant_p3_slot11.Image = replace_image(player3_form.plant_p3_slot11.Image, tempstring)
 
             player3_form.plant_p3_slot11.Visible = True
         End If
@@ -177,7 +177,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p3_array(counter1))(1) & Str(plantations_p3_array(counter1))(2) & ".bmp"
 
-            player3_form.plant_p3_slot12.Image = load_slot_image(player3_form.plant_p3_slot12.Image, tempstring)
+            player3_form.plant_p3_slot12.Image = replace_image(player3_form.plant_p3_slot12.Image, tempstring)
 
             player3_form.plant_p3_slot12.Visible = True
         End If
@@ -201,7 +201,7 @@ Partial Public Class Form1
             ' value throws here as well.
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot1.Image = load_slot_image(player4_form.plant_p4_slot1.Image, tempstring)
+            player4_form.plant_p4_slot1.Image = replace_image(player4_form.plant_p4_slot1.Image, tempstring)
 
             player4_form.plant_p4_slot1.Visible = True
         End If
@@ -213,7 +213,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot2.Image = load_slot_image(player4_form.plant_p4_slot2.Image, tempstring)
+            player4_form.plant_p4_slot2.Image = replace_image(player4_form.plant_p4_slot2.Image, tempstring)
 
             player4_form.plant_p4_slot2.Visible = True
         End If
@@ -226,7 +226,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot3.Image = load_slot_image(player4_form.plant_p4_slot3.Image, tempstring)
+            player4_form.plant_p4_slot3.Image = replace_image(player4_form.plant_p4_slot3.Image, tempstring)
 
             player4_form.plant_p4_slot3.Visible = True
         End If
@@ -239,7 +239,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot4.Image = load_slot_image(player4_form.plant_p4_slot4.Image, tempstring)
+            player4_form.plant_p4_slot4.Image = replace_image(player4_form.plant_p4_slot4.Image, tempstring)
 
             player4_form.plant_p4_slot4.Visible = True
         End If
@@ -251,7 +251,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot5.Image = load_slot_image(player4_form.plant_p4_slot5.Image, tempstring)
+            player4_form.plant_p4_slot5.Image = replace_image(player4_form.plant_p4_slot5.Image, tempstring)
 
             player4_form.plant_p4_slot5.Visible = True
         End If
@@ -263,7 +263,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot6.Image = load_slot_image(player4_form.plant_p4_slot6.Image, tempstring)
+            player4_form.plant_p4_slot6.Image = replace_image(player4_form.plant_p4_slot6.Image, tempstring)
 
             player4_form.plant_p4_slot6.Visible = True
         End If
@@ -275,7 +275,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot7.Image = load_slot_image(player4_form.plant_p4_slot7.Image, tempstring)
+            player4_form.plant_p4_slot7.Image = replace_image(player4_form.plant_p4_slot7.Image, tempstring)
 
             player4_form.plant_p4_slot7.Visible = True
         End If
@@ -289,7 +289,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot8.Image = load_slot_image(player4_form.plant_p4_slot8.Image, tempstring)
+            player4_form.plant_p4_slot8.Image = replace_image(player4_form.plant_p4_slot8.Image, tempstring)
 
             player4_form.plant_p4_slot8.Visible = True
         End If
@@ -301,7 +301,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot9.Image = load_slot_image(player4_form.plant_p4_slot9.Image, tempstring)
+            player4_form.plant_p4_slot9.Image = replace_image(player4_form.plant_p4_slot9.Image, tempstring)
 
             player4_form.plant_p4_slot9.Visible = True
         End If
@@ -314,7 +314,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot10.Image = load_slot_image(player4_form.plant_p4_slot10.Image, tempstring)
+            player4_form.plant_p4_slot10.Image = replace_image(player4_form.plant_p4_slot10.Image, tempstring)
 
             player4_form.plant_p4_slot10.Visible = True
         End If
@@ -326,7 +326,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot11.Image = load_slot_image(player4_form.plant_p4_slot11.Image, tempstring)
+            player4_form.plant_p4_slot11.Image = replace_image(player4_form.plant_p4_slot11.Image, tempstring)
 
             player4_form.plant_p4_slot11.Visible = True
         End If
@@ -338,7 +338,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p4_array(counter1))(1) & Str(plantations_p4_array(counter1))(2) & ".bmp"
 
-            player4_form.plant_p4_slot12.Image = load_slot_image(player4_form.plant_p4_slot12.Image, tempstring)
+            player4_form.plant_p4_slot12.Image = replace_image(player4_form.plant_p4_slot12.Image, tempstring)
 
             player4_form.plant_p4_slot12.Visible = True
         End If
@@ -359,7 +359,7 @@ Partial Public Class Form1
             ' Uses the same two-digit file naming as the other players' slots.
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot1.Image = load_slot_image(player5_form.plant_p5_slot1.Image, tempstring)
+            player5_form.plant_p5_slot1.Image = replace_image(player5_form.plant_p5_slot1.Image, tempstring)
 
             player5_form.plant_p5_slot1.Visible = True
         End If
@@ -371,7 +371,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot2.Image = load_slot_image(player5_form.plant_p5_slot2.Image, tempstring)
+            player5_form.plant_p5_slot2.Image = replace_image(player5_form.plant_p5_slot2.Image, tempstring)
 
             player5_form.plant_p5_slot2.Visible = True
         End If
@@ -384,7 +384,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot3.Image = load_slot_image(player5_form.plant_p5_slot3.Image, tempstring)
+            player5_form.plant_p5_slot3.Image = replace_image(player5_form.plant_p5_slot3.Image, tempstring)
 
             player5_form.plant_p5_slot3.Visible = True
         End If
@@ -397,7 +397,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot4.Image = load_slot_image(player5_form.plant_p5_slot4.Image, tempstring)
+            player5_form.plant_p5_slot4.Image = replace_image(player5_form.plant_p5_slot4.Image, tempstring)
 
             player5_form.plant_p5_slot4.Visible = True
         End If
@@ -409,7 +409,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot5.Image = load_slot_image(player5_form.plant_p5_slot5.Image, tempstring)
+            player5_form.plant_p5_slot5.Image = replace_image(player5_form.plant_p5_slot5.Image, tempstring)
 
             player5_form.plant_p5_slot5.Visible = True
         End If
@@ -421,7 +421,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot6.Image = load_slot_image(player5_form.plant_p5_slot6.Image, tempstring)
+            player5_form.plant_p5_slot6.Image = replace_image(player5_form.plant_p5_slot6.Image, tempstring)
 
             player5_form.plant_p5_slot6.Visible = True
         End If
@@ -433,7 +433,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot7.Image = load_slot_image(player5_form.plant_p5_slot7.Image, tempstring)
+            player5_form.plant_p5_slot7.Image = replace_image(player5_form.plant_p5_slot7.Image, tempstring)
 
             player5_form.plant_p5_slot7.Visible = True
         End If
@@ -447,7 +447,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot8.Image = load_slot_image(player5_form.plant_p5_slot8.Image, tempstring)
+            player5_form.plant_p5_slot8.Image = replace_image(player5_form.plant_p5_slot8.Image, tempstring)
 
             player5_form.plant_p5_slot8.Visible = True
         End If
@@ -459,7 +459,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot9.Image = load_slot_image(player5_form.plant_p5_slot9.Image, tempstring)
+            player5_form.plant_p5_slot9.Image = replace_image(player5_form.plant_p5_slot9.Image, tempstring)
 
             player5_form.plant_p5_slot9.Visible = True
         End If
@@ -472,7 +472,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot10.Image = load_slot_image(player5_form.plant_p5_slot10.Image, tempstring)
+            player5_form.plant_p5_slot10.Image = replace_image(player5_form.plant_p5_slot10.Image, tempstring)
 
             player5_form.plant_p5_slot10.Visible = True
         End If
@@ -484,7 +484,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot11.Image = load_slot_image(player5_form.plant_p5_slot11.Image, tempstring)
+            player5_form.plant_p5_slot11.Image = replace_image(player5_form.plant_p5_slot11.Image, tempstring)
 
             player5_form.plant_p5_slot11.Visible = True
         End If
@@ -496,7 +496,7 @@ Partial Public Class Form1
         Else
             tempstring = "pic/" & Str(plantations_p5_array(counter1))(1) & Str(plantations_p5_array(counter1))(2) & ".bmp"
 
-            player5_form.plant_p5_slot12.Image = load_slot_image(player5_form.plant_p5_slot12.Image, tempstring)
+            player5_form.plant_p5_slot12.Image = replace_image(player5_form.plant_p5_slot12.Image, tempstring)
 
             player5_form.plant_p5_slot12.Visible = True
         End If

@@ -25,7 +25,7 @@ Partial Public Class Form1
             ' The path is relative, so it resolves against the process's current directory rather
             ' than the executable's folder. FromFile throws if the bitmap is missing or
             ' unreadable, and the remaining slots are then left as they were.
-            player2_form.build_p2_slot1.Image = load_slot_image(player2_form.build_p2_slot1.Image, tempstring)
+            player2_form.build_p2_slot1.Image = replace_image(player2_form.build_p2_slot1.Image, tempstring)
             ' Visibility is set only after the load succeeds, so a failed load never shows a slot
             ' with a missing picture.
             player2_form.build_p2_slot1.Visible = True
@@ -38,7 +38,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot2.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot2.Image = load_slot_image(player2_form.build_p2_slot2.Image, tempstring)
+            player2_form.build_p2_slot2.Image = replace_image(player2_form.build_p2_slot2.Image, tempstring)
             player2_form.build_p2_slot2.Visible = True
         End If
 
@@ -49,7 +49,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot3.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot3.Image = load_slot_image(player2_form.build_p2_slot3.Image, tempstring)
+            player2_form.build_p2_slot3.Image = replace_image(player2_form.build_p2_slot3.Image, tempstring)
             player2_form.build_p2_slot3.Visible = True
         End If
 
@@ -60,7 +60,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot4.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot4.Image = load_slot_image(player2_form.build_p2_slot4.Image, tempstring)
+            player2_form.build_p2_slot4.Image = replace_image(player2_form.build_p2_slot4.Image, tempstring)
             player2_form.build_p2_slot4.Visible = True
         End If
 
@@ -71,7 +71,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot5.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot5.Image = load_slot_image(player2_form.build_p2_slot5.Image, tempstring)
+            player2_form.build_p2_slot5.Image = replace_image(player2_form.build_p2_slot5.Image, tempstring)
             player2_form.build_p2_slot5.Visible = True
         End If
 
@@ -82,7 +82,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot6.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot6.Image = load_slot_image(player2_form.build_p2_slot6.Image, tempstring)
+            player2_form.build_p2_slot6.Image = replace_image(player2_form.build_p2_slot6.Image, tempstring)
             player2_form.build_p2_slot6.Visible = True
         End If
 
@@ -93,7 +93,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot7.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot7.Image = load_slot_image(player2_form.build_p2_slot7.Image, tempstring)
+            player2_form.build_p2_slot7.Image = replace_image(player2_form.build_p2_slot7.Image, tempstring)
             player2_form.build_p2_slot7.Visible = True
         End If
 
@@ -104,7 +104,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot8.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot8.Image = load_slot_image(player2_form.build_p2_slot8.Image, tempstring)
+            player2_form.build_p2_slot8.Image = replace_image(player2_form.build_p2_slot8.Image, tempstring)
             player2_form.build_p2_slot8.Visible = True
         End If
 
@@ -115,7 +115,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot9.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot9.Image = load_slot_image(player2_form.build_p2_slot9.Image, tempstring)
+            player2_form.build_p2_slot9.Image = replace_image(player2_form.build_p2_slot9.Image, tempstring)
             player2_form.build_p2_slot9.Visible = True
         End If
 
@@ -126,7 +126,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot10.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot10.Image = load_slot_image(player2_form.build_p2_slot10.Image, tempstring)
+            player2_form.build_p2_slot10.Image = replace_image(player2_form.build_p2_slot10.Image, tempstring)
             player2_form.build_p2_slot10.Visible = True
         End If
 
@@ -137,7 +137,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot11.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot11.Image = load_slot_image(player2_form.build_p2_slot11.Image, tempstring)
+            player2_form.build_p2_slot11.Image = replace_image(player2_form.build_p2_slot11.Image, tempstring)
             player2_form.build_p2_slot11.Visible = True
         End If
 
@@ -148,7 +148,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot12.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot12.Image = load_slot_image(player2_form.build_p2_slot12.Image, tempstring)
+            player2_form.build_p2_slot12.Image = replace_image(player2_form.build_p2_slot12.Image, tempstring)
             player2_form.build_p2_slot12.Visible = True
         End If
 
@@ -159,7 +159,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot13.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot13.Image = load_slot_image(player2_form.build_p2_slot13.Image, tempstring)
+            player2_form.build_p2_slot13.Image = replace_image(player2_form.build_p2_slot13.Image, tempstring)
             player2_form.build_p2_slot13.Visible = True
         End If
 
@@ -168,7 +168,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot14.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot14.Image = load_slot_image(player2_form.build_p2_slot14.Image, tempstring)
+            player2_form.build_p2_slot14.Image = replace_image(player2_form.build_p2_slot14.Image, tempstring)
             player2_form.build_p2_slot14.Visible = True
         End If
 
@@ -177,7 +177,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot15.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot15.Image = load_slot_image(player2_form.build_p2_slot15.Image, tempstring)
+            player2_form.build_p2_slot15.Image = replace_image(player2_form.build_p2_slot15.Image, tempstring)
             player2_form.build_p2_slot15.Visible = True
         End If
 
@@ -186,7 +186,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot16.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot16.Image = load_slot_image(player2_form.build_p2_slot16.Image, tempstring)
+            player2_form.build_p2_slot16.Image = replace_image(player2_form.build_p2_slot16.Image, tempstring)
             player2_form.build_p2_slot16.Visible = True
         End If
 
@@ -195,7 +195,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot17.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot17.Image = load_slot_image(player2_form.build_p2_slot17.Image, tempstring)
+            player2_form.build_p2_slot17.Image = replace_image(player2_form.build_p2_slot17.Image, tempstring)
             player2_form.build_p2_slot17.Visible = True
         End If
 
@@ -204,7 +204,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot18.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot18.Image = load_slot_image(player2_form.build_p2_slot18.Image, tempstring)
+            player2_form.build_p2_slot18.Image = replace_image(player2_form.build_p2_slot18.Image, tempstring)
             player2_form.build_p2_slot18.Visible = True
         End If
 
@@ -213,7 +213,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot19.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot19.Image = load_slot_image(player2_form.build_p2_slot19.Image, tempstring)
+            player2_form.build_p2_slot19.Image = replace_image(player2_form.build_p2_slot19.Image, tempstring)
             player2_form.build_p2_slot19.Visible = True
         End If
 
@@ -222,7 +222,7 @@ Partial Public Class Form1
             player2_form.build_p2_slot20.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p2_array(counter1)).Chars(1) & Str(buildings_p2_array(counter1)).Chars(2) & Str(buildings_p2_array(counter1)).Chars(3) & ".bmp"
-            player2_form.build_p2_slot20.Image = load_slot_image(player2_form.build_p2_slot20.Image, tempstring)
+            player2_form.build_p2_slot20.Image = replace_image(player2_form.build_p2_slot20.Image, tempstring)
             player2_form.build_p2_slot20.Visible = True
         End If
 

@@ -30,7 +30,7 @@ Partial Public Class Form1
             ' The relative path is resolved against the process's current directory, not the
             ' program's folder. A missing or unreadable file throws here, and the remaining slots
             ' are not updated. FromFile keeps the file locked while the image is alive.
-            player3_form.build_p3_slot1.Image = load_slot_image(player3_form.build_p3_slot1.Image, tempstring)
+            player3_form.build_p3_slot1.Image = replace_image(player3_form.build_p3_slot1.Image, tempstring)
             player3_form.build_p3_slot1.Visible = True
         End If
 
@@ -46,7 +46,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot2.Image = load_slot_image(player3_form.build_p3_slot2.Image, tempstring)
+            player3_form.build_p3_slot2.Image = replace_image(player3_form.build_p3_slot2.Image, tempstring)
             player3_form.build_p3_slot2.Visible = True
         End If
 
@@ -60,7 +60,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot3.Image = load_slot_image(player3_form.build_p3_slot3.Image, tempstring)
+            player3_form.build_p3_slot3.Image = replace_image(player3_form.build_p3_slot3.Image, tempstring)
             player3_form.build_p3_slot3.Visible = True
         End If
 
@@ -74,7 +74,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot4.Image = load_slot_image(player3_form.build_p3_slot4.Image, tempstring)
+            player3_form.build_p3_slot4.Image = replace_image(player3_form.build_p3_slot4.Image, tempstring)
             player3_form.build_p3_slot4.Visible = True
         End If
 
@@ -88,7 +88,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot5.Image = load_slot_image(player3_form.build_p3_slot5.Image, tempstring)
+            player3_form.build_p3_slot5.Image = replace_image(player3_form.build_p3_slot5.Image, tempstring)
             player3_form.build_p3_slot5.Visible = True
         End If
 
@@ -102,7 +102,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot6.Image = load_slot_image(player3_form.build_p3_slot6.Image, tempstring)
+            player3_form.build_p3_slot6.Image = replace_image(player3_form.build_p3_slot6.Image, tempstring)
             player3_form.build_p3_slot6.Visible = True
         End If
 
@@ -116,7 +116,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot7.Image = load_slot_image(player3_form.build_p3_slot7.Image, tempstring)
+            player3_form.build_p3_slot7.Image = replace_image(player3_form.build_p3_slot7.Image, tempstring)
             player3_form.build_p3_slot7.Visible = True
         End If
 
@@ -130,7 +130,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot8.Image = load_slot_image(player3_form.build_p3_slot8.Image, tempstring)
+            player3_form.build_p3_slot8.Image = replace_image(player3_form.build_p3_slot8.Image, tempstring)
             player3_form.build_p3_slot8.Visible = True
         End If
 
@@ -144,7 +144,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot9.Image = load_slot_image(player3_form.build_p3_slot9.Image, tempstring)
+            player3_form.build_p3_slot9.Image = replace_image(player3_form.build_p3_slot9.Image, tempstring)
             player3_form.build_p3_slot9.Visible = True
         End If
 
@@ -158,7 +158,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot10.Image = load_slot_image(player3_form.build_p3_slot10.Image, tempstring)
+            player3_form.build_p3_slot10.Image = replace_image(player3_form.build_p3_slot10.Image, tempstring)
             player3_form.build_p3_slot10.Visible = True
         End If
         counter1 = counter1 + 1
@@ -171,7 +171,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot11.Image = load_slot_image(player3_form.build_p3_slot11.Image, tempstring)
+            player3_form.build_p3_slot11.Image = replace_image(player3_form.build_p3_slot11.Image, tempstring)
             player3_form.build_p3_slot11.Visible = True
         End If
 
@@ -185,7 +185,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot12.Image = load_slot_image(player3_form.build_p3_slot12.Image, tempstring)
+            player3_form.build_p3_slot12.Image = replace_image(player3_form.build_p3_slot12.Image, tempstring)
             player3_form.build_p3_slot12.Visible = True
         End If
 
@@ -199,7 +199,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot13.Image = load_slot_image(player3_form.build_p3_slot13.Image, tempstring)
+            player3_form.build_p3_slot13.Image = replace_image(player3_form.build_p3_slot13.Image, tempstring)
             player3_form.build_p3_slot13.Visible = True
         End If
 
@@ -211,7 +211,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot14.Image = load_slot_image(player3_form.build_p3_slot14.Image, tempstring)
+            player3_form.build_p3_slot14.Image = replace_image(player3_form.build_p3_slot14.Image, tempstring)
             player3_form.build_p3_slot14.Visible = True
         End If
 
@@ -223,7 +223,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot15.Image = load_slot_image(player3_form.build_p3_slot15.Image, tempstring)
+            player3_form.build_p3_slot15.Image = replace_image(player3_form.build_p3_slot15.Image, tempstring)
             player3_form.build_p3_slot15.Visible = True
         End If
 
@@ -235,7 +235,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot16.Image = load_slot_image(player3_form.build_p3_slot16.Image, tempstring)
+            player3_form.build_p3_slot16.Image = replace_image(player3_form.build_p3_slot16.Image, tempstring)
             player3_form.build_p3_slot16.Visible = True
         End If
 
@@ -247,7 +247,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot17.Image = load_slot_image(player3_form.build_p3_slot17.Image, tempstring)
+            player3_form.build_p3_slot17.Image = replace_image(player3_form.build_p3_slot17.Image, tempstring)
             player3_form.build_p3_slot17.Visible = True
         End If
 
@@ -259,7 +259,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot18.Image = load_slot_image(player3_form.build_p3_slot18.Image, tempstring)
+            player3_form.build_p3_slot18.Image = replace_image(player3_form.build_p3_slot18.Image, tempstring)
             player3_form.build_p3_slot18.Visible = True
         End If
 
@@ -271,7 +271,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot19.Image = load_slot_image(player3_form.build_p3_slot19.Image, tempstring)
+            player3_form.build_p3_slot19.Image = replace_image(player3_form.build_p3_slot19.Image, tempstring)
             player3_form.build_p3_slot19.Visible = True
         End If
 
@@ -283,7 +283,7 @@ Partial Public Class Form1
 
         Else
             tempstring = "pic/" & Str(buildings_p3_array(counter1)).Chars(1) & Str(buildings_p3_array(counter1)).Chars(2) & Str(buildings_p3_array(counter1)).Chars(3) & ".bmp"
-            player3_form.build_p3_slot20.Image = load_slot_image(player3_form.build_p3_slot20.Image, tempstring)
+            player3_form.build_p3_slot20.Image = replace_image(player3_form.build_p3_slot20.Image, tempstring)
             player3_form.build_p3_slot20.Visible = True
         End If
         counter1 = counter1 + 1

@@ -26,7 +26,7 @@ Partial Public Class Form1
             ' The relative path resolves against the process working directory, which need not be
             ' the executable's folder. Image.FromFile throws when the file is missing or is not a
             ' valid image. The file stays locked while the Image is in use.
-            player4_form.build_p4_slot1.Image = load_slot_image(player4_form.build_p4_slot1.Image, tempstring)
+            player4_form.build_p4_slot1.Image = replace_image(player4_form.build_p4_slot1.Image, tempstring)
             player4_form.build_p4_slot1.Visible = True
         End If
         ' Moves to the next element. Without it, the next block would reread this slot's code.
@@ -38,7 +38,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot2.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot2.Image = load_slot_image(player4_form.build_p4_slot2.Image, tempstring)
+            player4_form.build_p4_slot2.Image = replace_image(player4_form.build_p4_slot2.Image, tempstring)
             player4_form.build_p4_slot2.Visible = True
         End If
         counter1 += 1
@@ -49,7 +49,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot3.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot3.Image = load_slot_image(player4_form.build_p4_slot3.Image, tempstring)
+            player4_form.build_p4_slot3.Image = replace_image(player4_form.build_p4_slot3.Image, tempstring)
             player4_form.build_p4_slot3.Visible = True
         End If
         counter1 += 1
@@ -60,7 +60,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot4.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot4.Image = load_slot_image(player4_form.build_p4_slot4.Image, tempstring)
+            player4_form.build_p4_slot4.Image = replace_image(player4_form.build_p4_slot4.Image, tempstring)
             player4_form.build_p4_slot4.Visible = True
         End If
         counter1 += 1
@@ -71,7 +71,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot5.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot5.Image = load_slot_image(player4_form.build_p4_slot5.Image, tempstring)
+            player4_form.build_p4_slot5.Image = replace_image(player4_form.build_p4_slot5.Image, tempstring)
             player4_form.build_p4_slot5.Visible = True
         End If
         counter1 += 1
@@ -82,7 +82,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot6.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot6.Image = load_slot_image(player4_form.build_p4_slot6.Image, tempstring)
+            player4_form.build_p4_slot6.Image = replace_image(player4_form.build_p4_slot6.Image, tempstring)
             player4_form.build_p4_slot6.Visible = True
         End If
         counter1 += 1
@@ -93,7 +93,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot7.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot7.Image = load_slot_image(player4_form.build_p4_slot7.Image, tempstring)
+            player4_form.build_p4_slot7.Image = replace_image(player4_form.build_p4_slot7.Image, tempstring)
             player4_form.build_p4_slot7.Visible = True
         End If
         counter1 += 1
@@ -104,7 +104,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot8.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot8.Image = load_slot_image(player4_form.build_p4_slot8.Image, tempstring)
+            player4_form.build_p4_slot8.Image = replace_image(player4_form.build_p4_slot8.Image, tempstring)
             player4_form.build_p4_slot8.Visible = True
         End If
         counter1 += 1
@@ -115,7 +115,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot9.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot9.Image = load_slot_image(player4_form.build_p4_slot9.Image, tempstring)
+            player4_form.build_p4_slot9.Image = replace_image(player4_form.build_p4_slot9.Image, tempstring)
             player4_form.build_p4_slot9.Visible = True
         End If
         counter1 += 1
@@ -126,7 +126,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot10.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot10.Image = load_slot_image(player4_form.build_p4_slot10.Image, tempstring)
+            player4_form.build_p4_slot10.Image = replace_image(player4_form.build_p4_slot10.Image, tempstring)
             player4_form.build_p4_slot10.Visible = True
         End If
         counter1 += 1
@@ -137,7 +137,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot11.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot11.Image = load_slot_image(player4_form.build_p4_slot11.Image, tempstring)
+            player4_form.build_p4_slot11.Image = replace_image(player4_form.build_p4_slot11.Image, tempstring)
             player4_form.build_p4_slot11.Visible = True
         End If
         counter1 += 1
@@ -148,7 +148,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot12.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot12.Image = load_slot_image(player4_form.build_p4_slot12.Image, tempstring)
+            player4_form.build_p4_slot12.Image = replace_image(player4_form.build_p4_slot12.Image, tempstring)
             player4_form.build_p4_slot12.Visible = True
         End If
         counter1 += 1
@@ -159,7 +159,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot13.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot13.Image = load_slot_image(player4_form.build_p4_slot13.Image, tempstring)
+            player4_form.build_p4_slot13.Image = replace_image(player4_form.build_p4_slot13.Image, tempstring)
             player4_form.build_p4_slot13.Visible = True
         End If
         counter1 += 1
@@ -168,7 +168,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot14.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot14.Image = load_slot_image(player4_form.build_p4_slot14.Image, tempstring)
+            player4_form.build_p4_slot14.Image = replace_image(player4_form.build_p4_slot14.Image, tempstring)
             player4_form.build_p4_slot14.Visible = True
         End If
         counter1 += 1
@@ -177,7 +177,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot15.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot15.Image = load_slot_image(player4_form.build_p4_slot15.Image, tempstring)
+            player4_form.build_p4_slot15.Image = replace_image(player4_form.build_p4_slot15.Image, tempstring)
             player4_form.build_p4_slot15.Visible = True
         End If
         counter1 += 1
@@ -186,7 +186,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot16.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot16.Image = load_slot_image(player4_form.build_p4_slot16.Image, tempstring)
+            player4_form.build_p4_slot16.Image = replace_image(player4_form.build_p4_slot16.Image, tempstring)
             player4_form.build_p4_slot16.Visible = True
         End If
         counter1 += 1
@@ -195,7 +195,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot17.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot17.Image = load_slot_image(player4_form.build_p4_slot17.Image, tempstring)
+            player4_form.build_p4_slot17.Image = replace_image(player4_form.build_p4_slot17.Image, tempstring)
             player4_form.build_p4_slot17.Visible = True
         End If
         counter1 += 1
@@ -204,7 +204,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot18.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot18.Image = load_slot_image(player4_form.build_p4_slot18.Image, tempstring)
+            player4_form.build_p4_slot18.Image = replace_image(player4_form.build_p4_slot18.Image, tempstring)
             player4_form.build_p4_slot18.Visible = True
         End If
         counter1 += 1
@@ -213,7 +213,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot19.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot19.Image = load_slot_image(player4_form.build_p4_slot19.Image, tempstring)
+            player4_form.build_p4_slot19.Image = replace_image(player4_form.build_p4_slot19.Image, tempstring)
             player4_form.build_p4_slot19.Visible = True
         End If
         counter1 += 1
@@ -222,7 +222,7 @@ Partial Public Class Form1
             player4_form.build_p4_slot20.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p4_array(counter1)).Chars(1) & Str(buildings_p4_array(counter1)).Chars(2) & Str(buildings_p4_array(counter1)).Chars(3) & ".bmp"
-            player4_form.build_p4_slot20.Image = load_slot_image(player4_form.build_p4_slot20.Image, tempstring)
+            player4_form.build_p4_slot20.Image = replace_image(player4_form.build_p4_slot20.Image, tempstring)
             player4_form.build_p4_slot20.Visible = True
         End If
         ' This last increment leaves the cursor at 20, one past the last element read.

@@ -20,7 +20,7 @@ Partial Public Class Form1
             ' The path is relative, so it resolves against the current working directory.
             ' Image.FromFile throws if the bitmap is missing or unreadable, and it keeps the file
             ' open while the image is alive.
-            player5_form.build_p5_slot1.Image = load_slot_image(player5_form.build_p5_slot1.Image, tempstring)
+            player5_form.build_p5_slot1.Image = replace_image(player5_form.build_p5_slot1.Image, tempstring)
             player5_form.build_p5_slot1.Visible = True
         End If
 
@@ -32,7 +32,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot2.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot2.Image = load_slot_image(player5_form.build_p5_slot2.Image, tempstring)
+            player5_form.build_p5_slot2.Image = replace_image(player5_form.build_p5_slot2.Image, tempstring)
             player5_form.build_p5_slot2.Visible = True
         End If
 
@@ -43,7 +43,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot3.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot3.Image = load_slot_image(player5_form.build_p5_slot3.Image, tempstring)
+            player5_form.build_p5_slot3.Image = replace_image(player5_form.build_p5_slot3.Image, tempstring)
             player5_form.build_p5_slot3.Visible = True
         End If
 
@@ -54,7 +54,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot4.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot4.Image = load_slot_image(player5_form.build_p5_slot4.Image, tempstring)
+            player5_form.build_p5_slot4.Image = replace_image(player5_form.build_p5_slot4.Image, tempstring)
             player5_form.build_p5_slot4.Visible = True
         End If
 
@@ -65,7 +65,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot5.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot5.Image = load_slot_image(player5_form.build_p5_slot5.Image, tempstring)
+            player5_form.build_p5_slot5.Image = replace_image(player5_form.build_p5_slot5.Image, tempstring)
             player5_form.build_p5_slot5.Visible = True
         End If
 
@@ -76,7 +76,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot6.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot6.Image = load_slot_image(player5_form.build_p5_slot6.Image, tempstring)
+            player5_form.build_p5_slot6.Image = replace_image(player5_form.build_p5_slot6.Image, tempstring)
             player5_form.build_p5_slot6.Visible = True
         End If
 
@@ -87,7 +87,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot7.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot7.Image = load_slot_image(player5_form.build_p5_slot7.Image, tempstring)
+            player5_form.build_p5_slot7.Image = replace_image(player5_form.build_p5_slot7.Image, tempstring)
             player5_form.build_p5_slot7.Visible = True
         End If
 
@@ -98,7 +98,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot8.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot8.Image = load_slot_image(player5_form.build_p5_slot8.Image, tempstring)
+            player5_form.build_p5_slot8.Image = replace_image(player5_form.build_p5_slot8.Image, tempstring)
             player5_form.build_p5_slot8.Visible = True
         End If
 
@@ -109,7 +109,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot9.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot9.Image = load_slot_image(player5_form.build_p5_slot9.Image, tempstring)
+            player5_form.build_p5_slot9.Image = replace_image(player5_form.build_p5_slot9.Image, tempstring)
             player5_form.build_p5_slot9.Visible = True
         End If
 
@@ -120,7 +120,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot10.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot10.Image = load_slot_image(player5_form.build_p5_slot10.Image, tempstring)
+            player5_form.build_p5_slot10.Image = replace_image(player5_form.build_p5_slot10.Image, tempstring)
             player5_form.build_p5_slot10.Visible = True
         End If
 
@@ -131,7 +131,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot11.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot11.Image = load_slot_image(player5_form.build_p5_slot11.Image, tempstring)
+            player5_form.build_p5_slot11.Image = replace_image(player5_form.build_p5_slot11.Image, tempstring)
             player5_form.build_p5_slot11.Visible = True
         End If
 
@@ -142,7 +142,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot12.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot12.Image = load_slot_image(player5_form.build_p5_slot12.Image, tempstring)
+            player5_form.build_p5_slot12.Image = replace_image(player5_form.build_p5_slot12.Image, tempstring)
             player5_form.build_p5_slot12.Visible = True
         End If
 
@@ -153,7 +153,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot13.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot13.Image = load_slot_image(player5_form.build_p5_slot13.Image, tempstring)
+            player5_form.build_p5_slot13.Image = replace_image(player5_form.build_p5_slot13.Image, tempstring)
             player5_form.build_p5_slot13.Visible = True
         End If
 
@@ -162,7 +162,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot14.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot14.Image = load_slot_image(player5_form.build_p5_slot14.Image, tempstring)
+            player5_form.build_p5_slot14.Image = replace_image(player5_form.build_p5_slot14.Image, tempstring)
             player5_form.build_p5_slot14.Visible = True
         End If
 
@@ -171,7 +171,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot15.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot15.Image = load_slot_image(player5_form.build_p5_slot15.Image, tempstring)
+            player5_form.build_p5_slot15.Image = replace_image(player5_form.build_p5_slot15.Image, tempstring)
             player5_form.build_p5_slot15.Visible = True
         End If
 
@@ -180,7 +180,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot16.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot16.Image = load_slot_image(player5_form.build_p5_slot16.Image, tempstring)
+            player5_form.build_p5_slot16.Image = replace_image(player5_form.build_p5_slot16.Image, tempstring)
             player5_form.build_p5_slot16.Visible = True
         End If
 
@@ -189,7 +189,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot17.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot17.Image = load_slot_image(player5_form.build_p5_slot17.Image, tempstring)
+            player5_form.build_p5_slot17.Image = replace_image(player5_form.build_p5_slot17.Image, tempstring)
             player5_form.build_p5_slot17.Visible = True
         End If
 
@@ -198,7 +198,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot18.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot18.Image = load_slot_image(player5_form.build_p5_slot18.Image, tempstring)
+            player5_form.build_p5_slot18.Image = replace_image(player5_form.build_p5_slot18.Image, tempstring)
             player5_form.build_p5_slot18.Visible = True
         End If
 
@@ -207,7 +207,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot19.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot19.Image = load_slot_image(player5_form.build_p5_slot19.Image, tempstring)
+            player5_form.build_p5_slot19.Image = replace_image(player5_form.build_p5_slot19.Image, tempstring)
             player5_form.build_p5_slot19.Visible = True
         End If
 
@@ -216,7 +216,7 @@ Partial Public Class Form1
             player5_form.build_p5_slot20.Visible = False
         Else
             tempstring = "pic/" & Str(buildings_p5_array(counter1)).Chars(1) & Str(buildings_p5_array(counter1)).Chars(2) & Str(buildings_p5_array(counter1)).Chars(3) & ".bmp"
-            player5_form.build_p5_slot20.Image = load_slot_image(player5_form.build_p5_slot20.Image, tempstring)
+            player5_form.build_p5_slot20.Image = replace_image(player5_form.build_p5_slot20.Image, tempstring)
             player5_form.build_p5_slot20.Visible = True
         End If
         ' Leaves counter1 at 20.

@@ -342,7 +342,7 @@ Partial Public Class Form1
             ' each value must be two digits.
             tempstring = "pic/" + Str(plantation_available_array(0)).Chars(1) + Str(plantation_available_array(0)).Chars(2) + ".bmp"
             plantation_available_slot1.Visible = True
-            plantation_available_slot1.Image = load_slot_image(plantation_available_slot1.Image, tempstring)
+            plantation_available_slot1.Image = replace_image(plantation_available_slot1.Image, tempstring)
         Else
             plantation_available_slot1.Visible = False
         End If
@@ -350,7 +350,7 @@ Partial Public Class Form1
         If plantation_available_array(1) <> 0 Then
             tempstring = "pic/" + Str(plantation_available_array(1)).Chars(1) + Str(plantation_available_array(1)).Chars(2) + ".bmp"
             plantation_available_slot2.Visible = True
-            plantation_available_slot2.Image = load_slot_image(plantation_available_slot2.Image, tempstring)
+            plantation_available_slot2.Image = replace_image(plantation_available_slot2.Image, tempstring)
         Else
             plantation_available_slot2.Visible = False
         End If
@@ -358,7 +358,7 @@ Partial Public Class Form1
         If plantation_available_array(2) <> 0 Then
             tempstring = "pic/" + Str(plantation_available_array(2)).Chars(1) + Str(plantation_available_array(2)).Chars(2) + ".bmp"
             plantation_available_slot3.Visible = True
-            plantation_available_slot3.Image = load_slot_image(plantation_available_slot3.Image, tempstring)
+            plantation_available_slot3.Image = replace_image(plantation_available_slot3.Image, tempstring)
         Else
             plantation_available_slot3.Visible = False
         End If
@@ -366,7 +366,7 @@ Partial Public Class Form1
         If plantation_available_array(3) <> 0 Then
             tempstring = "pic/" + Str(plantation_available_array(3)).Chars(1) + Str(plantation_available_array(3)).Chars(2) + ".bmp"
             plantation_available_slot4.Visible = True
-            plantation_available_slot4.Image = load_slot_image(plantation_available_slot4.Image, tempstring)
+            plantation_available_slot4.Image = replace_image(plantation_available_slot4.Image, tempstring)
         Else
             plantation_available_slot4.Visible = False
         End If
@@ -374,7 +374,7 @@ Partial Public Class Form1
         If plantation_available_array(4) <> 0 Then
             tempstring = "pic/" + Str(plantation_available_array(4)).Chars(1) + Str(plantation_available_array(4)).Chars(2) + ".bmp"
             plantation_available_slot5.Visible = True
-            plantation_available_slot5.Image = load_slot_image(plantation_available_slot5.Image, tempstring)
+            plantation_available_slot5.Image = replace_image(plantation_available_slot5.Image, tempstring)
         Else
             plantation_available_slot5.Visible = False
         End If
@@ -382,7 +382,7 @@ Partial Public Class Form1
         If plantation_available_array(5) <> 0 Then
             tempstring = "pic/" + Str(plantation_available_array(5)).Chars(1) + Str(plantation_available_array(5)).Chars(2) + ".bmp"
             plantation_available_slot6.Visible = True
-            plantation_available_slot6.Image = load_slot_image(plantation_available_slot6.Image, tempstring)
+            plantation_available_slot6.Image = replace_image(plantation_available_slot6.Image, tempstring)
         Else
             plantation_available_slot6.Visible = False
         End If
@@ -589,16 +589,16 @@ Partial Public Class Form1
         ' gives "pic\b4.bmp". There is no empty-slot check, so a zero also loads a file,
         ' "pic/b0.bmp", which must exist.
         tempstring = "pic/b" + Str(trading_house_array(0)).Chars(1) + ".bmp"
-        tradehouse_slot1.Image = load_slot_image(tradehouse_slot1.Image, tempstring)
+        tradehouse_slot1.Image = replace_image(tradehouse_slot1.Image, tempstring)
 
         tempstring = "pic/b" + Str(trading_house_array(1)).Chars(1) + ".bmp"
-        tradehouse_slot2.Image = load_slot_image(tradehouse_slot2.Image, tempstring)
+        tradehouse_slot2.Image = replace_image(tradehouse_slot2.Image, tempstring)
 
         tempstring = "pic/b" + Str(trading_house_array(2)).Chars(1) + ".bmp"
-        tradehouse_slot3.Image = load_slot_image(tradehouse_slot3.Image, tempstring)
+        tradehouse_slot3.Image = replace_image(tradehouse_slot3.Image, tempstring)
 
         tempstring = "pic/b" + Str(trading_house_array(3)).Chars(1) + ".bmp"
-        tradehouse_slot4.Image = load_slot_image(tradehouse_slot4.Image, tempstring)
+        tradehouse_slot4.Image = replace_image(tradehouse_slot4.Image, tempstring)
 
     End Sub
 

@@ -31,7 +31,7 @@ Partial Public Class Form1
             ' The path is relative, so it resolves against the process's current directory, not
             ' the program's folder. FromFile throws if the file is missing or is not a readable
             ' image. Any later slots then keep their old state.
-            build_p1_slot1.Image = load_slot_image(build_p1_slot1.Image, Me.tempstring) ' picture stuff
+            build_p1_slot1.Image = replace_image(build_p1_slot1.Image, Me.tempstring) ' picture stuff
             build_p1_slot1.Visible = True
         End If
 
@@ -43,7 +43,7 @@ Partial Public Class Form1
             build_p1_slot2.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot2.Image = load_slot_image(build_p1_slot2.Image, Me.tempstring) ' picture stuff
+            build_p1_slot2.Image = replace_image(build_p1_slot2.Image, Me.tempstring) ' picture stuff
             build_p1_slot2.Visible = True
         End If
 
@@ -55,7 +55,7 @@ Partial Public Class Form1
             build_p1_slot3.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot3.Image = load_slot_image(build_p1_slot3.Image, Me.tempstring) ' picture stuff
+            build_p1_slot3.Image = replace_image(build_p1_slot3.Image, Me.tempstring) ' picture stuff
             build_p1_slot3.Visible = True
         End If
 
@@ -67,7 +67,7 @@ Partial Public Class Form1
             build_p1_slot4.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot4.Image = load_slot_image(build_p1_slot4.Image, Me.tempstring) ' picture stuff
+            build_p1_slot4.Image = replace_image(build_p1_slot4.Image, Me.tempstring) ' picture stuff
             build_p1_slot4.Visible = True
         End If
 
@@ -79,7 +79,7 @@ Partial Public Class Form1
             build_p1_slot5.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot5.Image = load_slot_image(build_p1_slot5.Image, Me.tempstring) ' picture stuff
+            build_p1_slot5.Image = replace_image(build_p1_slot5.Image, Me.tempstring) ' picture stuff
             build_p1_slot5.Visible = True
         End If
 
@@ -91,7 +91,7 @@ Partial Public Class Form1
             build_p1_slot6.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot6.Image = load_slot_image(build_p1_slot6.Image, Me.tempstring) ' picture stuff
+            build_p1_slot6.Image = replace_image(build_p1_slot6.Image, Me.tempstring) ' picture stuff
             build_p1_slot6.Visible = True
         End If
 
@@ -103,7 +103,7 @@ Partial Public Class Form1
             build_p1_slot7.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot7.Image = load_slot_image(build_p1_slot7.Image, Me.tempstring) ' picture stuff
+            build_p1_slot7.Image = replace_image(build_p1_slot7.Image, Me.tempstring) ' picture stuff
             build_p1_slot7.Visible = True
         End If
 
@@ -115,7 +115,7 @@ Partial Public Class Form1
             build_p1_slot8.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot8.Image = load_slot_image(build_p1_slot8.Image, Me.tempstring) ' picture stuff
+            build_p1_slot8.Image = replace_image(build_p1_slot8.Image, Me.tempstring) ' picture stuff
             build_p1_slot8.Visible = True
         End If
 
@@ -127,7 +127,7 @@ Partial Public Class Form1
             build_p1_slot9.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot9.Image = load_slot_image(build_p1_slot9.Image, Me.tempstring) ' picture stuff
+            build_p1_slot9.Image = replace_image(build_p1_slot9.Image, Me.tempstring) ' picture stuff
             build_p1_slot9.Visible = True
         End If
 
@@ -139,7 +139,7 @@ Partial Public Class Form1
             build_p1_slot10.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot10.Image = load_slot_image(build_p1_slot10.Image, Me.tempstring) ' picture stuff
+            build_p1_slot10.Image = replace_image(build_p1_slot10.Image, Me.tempstring) ' picture stuff
             build_p1_slot10.Visible = True
         End If
 
@@ -151,7 +151,7 @@ Partial Public Class Form1
             build_p1_slot11.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot11.Image = load_slot_image(build_p1_slot11.Image, Me.tempstring) ' picture stuff
+            build_p1_slot11.Image = replace_image(build_p1_slot11.Image, Me.tempstring) ' picture stuff
             build_p1_slot11.Visible = True
         End If
 
@@ -163,7 +163,7 @@ Partial Public Class Form1
             build_p1_slot12.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot12.Image = load_slot_image(build_p1_slot12.Image, Me.tempstring) ' picture stuff
+            build_p1_slot12.Image = replace_image(build_p1_slot12.Image, Me.tempstring) ' picture stuff
             build_p1_slot12.Visible = True
         End If
 
@@ -175,7 +175,7 @@ Partial Public Class Form1
             build_p1_slot13.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot13.Image = load_slot_image(build_p1_slot13.Image, Me.tempstring) ' picture stuff
+            build_p1_slot13.Image = replace_image(build_p1_slot13.Image, Me.tempstring) ' picture stuff
             build_p1_slot13.Visible = True
         End If
 
@@ -185,7 +185,7 @@ Partial Public Class Form1
             build_p1_slot14.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot14.Image = load_slot_image(build_p1_slot14.Image, Me.tempstring) ' picture stuff
+            build_p1_slot14.Image = replace_image(build_p1_slot14.Image, Me.tempstring) ' picture stuff
             build_p1_slot14.Visible = True
         End If
 
@@ -195,7 +195,7 @@ Partial Public Class Form1
             build_p1_slot15.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot15.Image = load_slot_image(build_p1_slot15.Image, Me.tempstring) ' picture stuff
+            build_p1_slot15.Image = replace_image(build_p1_slot15.Image, Me.tempstring) ' picture stuff
             build_p1_slot15.Visible = True
         End If
 
@@ -205,7 +205,7 @@ Partial Public Class Form1
             build_p1_slot16.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot16.Image = load_slot_image(build_p1_slot16.Image, Me.tempstring) ' picture stuff
+            build_p1_slot16.Image = replace_image(build_p1_slot16.Image, Me.tempstring) ' picture stuff
             build_p1_slot16.Visible = True
         End If
 
@@ -215,7 +215,7 @@ Partial Public Class Form1
             build_p1_slot17.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot17.Image = load_slot_image(build_p1_slot17.Image, Me.tempstring) ' picture stuff
+            build_p1_slot17.Image = replace_image(build_p1_slot17.Image, Me.tempstring) ' picture stuff
             build_p1_slot17.Visible = True
         End If
 
@@ -225,7 +225,7 @@ Partial Public Class Form1
             build_p1_slot18.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot18.Image = load_slot_image(build_p1_slot18.Image, Me.tempstring) ' picture stuff
+            build_p1_slot18.Image = replace_image(build_p1_slot18.Image, Me.tempstring) ' picture stuff
             build_p1_slot18.Visible = True
         End If
 
@@ -235,7 +235,7 @@ Partial Public Class Form1
             build_p1_slot19.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot19.Image = load_slot_image(build_p1_slot19.Image, Me.tempstring) ' picture stuff
+            build_p1_slot19.Image = replace_image(build_p1_slot19.Image, Me.tempstring) ' picture stuff
             build_p1_slot19.Visible = True
         End If
 
@@ -245,7 +245,7 @@ Partial Public Class Form1
             build_p1_slot20.Visible = False
         Else
             Me.tempstring = "pic/" & Str(buildings_p1_array(counter1))(1) & Str(buildings_p1_array(counter1))(2) & Str(buildings_p1_array(counter1))(3) & ".bmp"
-            build_p1_slot20.Image = load_slot_image(build_p1_slot20.Image, Me.tempstring) ' picture stuff
+            build_p1_slot20.Image = replace_image(build_p1_slot20.Image, Me.tempstring) ' picture stuff
             build_p1_slot20.Visible = True
         End If
 
