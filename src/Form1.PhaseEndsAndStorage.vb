@@ -426,7 +426,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Function is_good_stored(ByVal good_index As Long) As Boolean
+    Private Function is_good_stored(ByVal good_index As Integer) As Boolean
         Select Case good_index
             Case 0
                 Return stored_indigo
