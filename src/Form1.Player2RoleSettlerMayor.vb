@@ -298,7 +298,7 @@ Partial Public Class Form1
             End If
 
             If role_choice = "builder" Then
-                If role_builder_pic.Visible = True And chance = True Then
+                If role_builder_pic.Visible = True Then
                     infobox_role(p2_name & " has chosen the Builder.", "role_builder")
 
                     builder_round = True

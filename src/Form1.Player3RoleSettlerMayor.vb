@@ -255,7 +255,7 @@ Partial Public Class Form1
 
 
             If role_choice = "builder" Then
-                If role_builder_pic.Visible = True And chance = True Then
+                If role_builder_pic.Visible = True Then
                     infobox_role(p3_name & " has chosen the Builder.", "role_builder")
                     builder_round = True
                     role_builder_pic.Visible = False

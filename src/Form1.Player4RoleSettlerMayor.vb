@@ -324,10 +324,7 @@ Partial Public Class Form1
             End If
 
             If role_choice = "builder" Then
-                ' Builder alone also needs chance to be True here. At this point chance holds
-                ' whatever roll ran last above, so a Builder pick can fall through. The While loop
-                ' then makes a fresh pass with new rolls.
-                If role_builder_pic.Visible = True And chance = True Then
+                If role_builder_pic.Visible = True Then
                     infobox_role(p4_name & " has chosen the Builder.", "role_builder")
                     builder_round = True
                     role_builder_pic.Visible = False

@@ -294,7 +294,7 @@ Partial Public Class Form1
                 next_turn_routine()
             End If
 
-            If role_choice = "builder" And role_builder_pic.Visible = True And chance = True Then
+            If role_choice = "builder" And role_builder_pic.Visible = True Then
                 infobox_role(p5_name & " has chosen the Builder.", "role_builder")
                 builder_round = True
                 role_builder_pic.Visible = False
