@@ -45,8 +45,6 @@ Partial Public Class Form1
             shipc_slot8.Visible = True
         End If
 
-        release_ship_slot_images()
-
         ' Str puts a leading space before a non-negative number, so Chars(1) is its first digit.
         ' For example, Str(3) is " 3", which gives "pic\b3.bmp". Only that one digit reaches the
         ' file name, so index 2 must hold a code from 0 to 9 for its own picture to load.
@@ -58,173 +56,173 @@ Partial Public Class Form1
             ' Image.FromFile loads from a path relative to the current working directory and
             ' throws if the file is not there. The "pic" folder must sit beside the working
             ' directory.
-            shipa_slot1.Image = Image.FromFile(tempstring)
+            shipa_slot1.Image = replace_image(shipa_slot1.Image, tempstring)
             shipa_slot1.Visible = True
         Else
-            shipa_slot1.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot1.Image = replace_image(shipa_slot1.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot1.Visible = False
         End If
 
         If shipa_array(1) >= 2 Then
-            shipa_slot2.Image = Image.FromFile(tempstring)
+            shipa_slot2.Image = replace_image(shipa_slot2.Image, tempstring)
             shipa_slot2.Visible = True
         Else
-            shipa_slot2.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot2.Image = replace_image(shipa_slot2.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot2.Visible = False
         End If
 
         If shipa_array(1) >= 3 Then
-            shipa_slot3.Image = Image.FromFile(tempstring)
+            shipa_slot3.Image = replace_image(shipa_slot3.Image, tempstring)
             shipa_slot3.Visible = True
         Else
-            shipa_slot3.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot3.Image = replace_image(shipa_slot3.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot3.Visible = False
         End If
 
         If shipa_array(1) >= 4 Then
-            shipa_slot4.Image = Image.FromFile(tempstring)
+            shipa_slot4.Image = replace_image(shipa_slot4.Image, tempstring)
             shipa_slot4.Visible = True
         Else
-            shipa_slot4.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot4.Image = replace_image(shipa_slot4.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot4.Visible = False
         End If
 
         If shipa_array(1) >= 5 Then
-            shipa_slot5.Image = Image.FromFile(tempstring)
+            shipa_slot5.Image = replace_image(shipa_slot5.Image, tempstring)
             shipa_slot5.Visible = True
         Else
-            shipa_slot5.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot5.Image = replace_image(shipa_slot5.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot5.Visible = False
         End If
 
         If shipa_array(1) >= 6 Then
-            shipa_slot6.Image = Image.FromFile(tempstring)
+            shipa_slot6.Image = replace_image(shipa_slot6.Image, tempstring)
             shipa_slot6.Visible = True
         Else
-            shipa_slot6.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipa_slot6.Image = replace_image(shipa_slot6.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipa_slot6.Visible = False
         End If
         ' Ship b takes its picture from shipb_array(2) the same way, which is why tempstring is
         ' rebuilt before its slots.
         tempstring = "pic/" & "b" & Str(shipb_array(2)).Chars(1) & ".bmp"
         If shipb_array(1) >= 1 Then
-            shipb_slot1.Image = Image.FromFile(tempstring)
+            shipb_slot1.Image = replace_image(shipb_slot1.Image, tempstring)
             shipb_slot1.Visible = True
         Else
-            shipb_slot1.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot1.Image = replace_image(shipb_slot1.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot1.Visible = False
         End If
 
         If shipb_array(1) >= 2 Then
-            shipb_slot2.Image = Image.FromFile(tempstring)
+            shipb_slot2.Image = replace_image(shipb_slot2.Image, tempstring)
             shipb_slot2.Visible = True
         Else
-            shipb_slot2.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot2.Image = replace_image(shipb_slot2.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot2.Visible = False
         End If
 
         If shipb_array(1) >= 3 Then
-            shipb_slot3.Image = Image.FromFile(tempstring)
+            shipb_slot3.Image = replace_image(shipb_slot3.Image, tempstring)
             shipb_slot3.Visible = True
         Else
-            shipb_slot3.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot3.Image = replace_image(shipb_slot3.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot3.Visible = False
         End If
 
         If shipb_array(1) >= 4 Then
-            shipb_slot4.Image = Image.FromFile(tempstring)
+            shipb_slot4.Image = replace_image(shipb_slot4.Image, tempstring)
             shipb_slot4.Visible = True
         Else
-            shipb_slot4.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot4.Image = replace_image(shipb_slot4.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot4.Visible = False
         End If
 
         If shipb_array(1) >= 5 Then
-            shipb_slot5.Image = Image.FromFile(tempstring)
+            shipb_slot5.Image = replace_image(shipb_slot5.Image, tempstring)
             shipb_slot5.Visible = True
         Else
-            shipb_slot5.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot5.Image = replace_image(shipb_slot5.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot5.Visible = False
         End If
 
         If shipb_array(1) >= 6 Then
-            shipb_slot6.Image = Image.FromFile(tempstring)
+            shipb_slot6.Image = replace_image(shipb_slot6.Image, tempstring)
             shipb_slot6.Visible = True
         Else
-            shipb_slot6.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot6.Image = replace_image(shipb_slot6.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot6.Visible = False
         End If
 
         If shipb_array(1) >= 7 Then
-            shipb_slot7.Image = Image.FromFile(tempstring)
+            shipb_slot7.Image = replace_image(shipb_slot7.Image, tempstring)
             shipb_slot7.Visible = True
         Else
-            shipb_slot7.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipb_slot7.Image = replace_image(shipb_slot7.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipb_slot7.Visible = False
         End If
 
         tempstring = "pic/" & "b" & Str(shipc_array(2)).Chars(1) & ".bmp"
         If shipc_array(1) >= 1 Then
-            shipc_slot1.Image = Image.FromFile(tempstring)
+            shipc_slot1.Image = replace_image(shipc_slot1.Image, tempstring)
             shipc_slot1.Visible = True
         Else
-            shipc_slot1.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot1.Image = replace_image(shipc_slot1.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot1.Visible = False
         End If
 
         If shipc_array(1) >= 2 Then
-            shipc_slot2.Image = Image.FromFile(tempstring)
+            shipc_slot2.Image = replace_image(shipc_slot2.Image, tempstring)
             shipc_slot2.Visible = True
         Else
-            shipc_slot2.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot2.Image = replace_image(shipc_slot2.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot2.Visible = False
         End If
 
         If shipc_array(1) >= 3 Then
-            shipc_slot3.Image = Image.FromFile(tempstring)
+            shipc_slot3.Image = replace_image(shipc_slot3.Image, tempstring)
             shipc_slot3.Visible = True
         Else
-            shipc_slot3.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot3.Image = replace_image(shipc_slot3.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot3.Visible = False
         End If
 
         If shipc_array(1) >= 4 Then
-            shipc_slot4.Image = Image.FromFile(tempstring)
+            shipc_slot4.Image = replace_image(shipc_slot4.Image, tempstring)
             shipc_slot4.Visible = True
         Else
-            shipc_slot4.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot4.Image = replace_image(shipc_slot4.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot4.Visible = False
         End If
 
         If shipc_array(1) >= 5 Then
-            shipc_slot5.Image = Image.FromFile(tempstring)
+            shipc_slot5.Image = replace_image(shipc_slot5.Image, tempstring)
             shipc_slot5.Visible = True
         Else
-            shipc_slot5.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot5.Image = replace_image(shipc_slot5.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot5.Visible = False
         End If
 
         If shipc_array(1) >= 6 Then
-            shipc_slot6.Image = Image.FromFile(tempstring)
+            shipc_slot6.Image = replace_image(shipc_slot6.Image, tempstring)
             shipc_slot6.Visible = True
         Else
-            shipc_slot6.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot6.Image = replace_image(shipc_slot6.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot6.Visible = False
         End If
 
         If shipc_array(1) >= 7 Then
-            shipc_slot7.Image = Image.FromFile(tempstring)
+            shipc_slot7.Image = replace_image(shipc_slot7.Image, tempstring)
             shipc_slot7.Visible = True
         Else
-            shipc_slot7.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot7.Image = replace_image(shipc_slot7.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot7.Visible = False
         End If
 
         If shipc_array(1) >= 8 Then
-            shipc_slot8.Image = Image.FromFile(tempstring)
+            shipc_slot8.Image = replace_image(shipc_slot8.Image, tempstring)
             shipc_slot8.Visible = True
         Else
-            shipc_slot8.Image = Image.FromFile("pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
+            shipc_slot8.Image = replace_image(shipc_slot8.Image, "pic/b0.bmp") 'shows a white square - indicating an empty slot on the ship
             shipc_slot8.Visible = False
         End If
 
@@ -233,16 +231,6 @@ Partial Public Class Form1
         Label8.Text = Str(shipb_array(3))
         Label9.Text = Str(shipc_array(3))
 
-    End Sub
-
-    Private Sub release_ship_slot_images()
-        For Each slot As PictureBox In New PictureBox() {shipa_slot1, shipa_slot2, shipa_slot3, shipa_slot4, shipa_slot5, shipa_slot6, _
-                shipb_slot1, shipb_slot2, shipb_slot3, shipb_slot4, shipb_slot5, shipb_slot6, shipb_slot7, _
-                shipc_slot1, shipc_slot2, shipc_slot3, shipc_slot4, shipc_slot5, shipc_slot6, shipc_slot7, shipc_slot8}
-            Dim old_image As Image = slot.Image
-            slot.Image = Nothing
-            If old_image IsNot Nothing Then old_image.Dispose()
-        Next slot
     End Sub
 
     ''' <summary>
